@@ -1,0 +1,57 @@
+Partial Class SymbolLibraryUI
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Panel8 As Panel
+    Friend WithEvents ContextMenuFolder As ContextMenuStrip
+    Friend WithEvents tsmAddNewFolder As ToolStripMenuItem
+    Friend WithEvents tsmRenameFolder As ToolStripMenuItem
+    Friend WithEvents tsmDeleteFolder As ToolStripMenuItem
+    Friend WithEvents ContextMenuSymbols As ContextMenuStrip
+    Friend WithEvents tsmAddNewSymbol As ToolStripMenuItem
+    Friend WithEvents tsmBuildNewSymbol As ToolStripMenuItem
+    Friend WithEvents tsmConfigureAddDCValeSymbol As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents tsmEditSymbol As ToolStripMenuItem
+    Friend WithEvents tsmEditSymbolProperties As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents tsmDeleteSymbol As ToolStripMenuItem
+    Friend WithEvents ContextMenuLinkedModels As ContextMenuStrip
+    Friend WithEvents tsmLinkExistingModel As ToolStripMenuItem
+    Friend WithEvents tsmCreateNewModelLink As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents tsmDeleteLink As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents tsmEditComponentType As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents tsmMoveUp As ToolStripMenuItem
+    Friend WithEvents tsmMoveDown As ToolStripMenuItem
+    Friend WithEvents lblResultStatus As Label
+    Friend WithEvents ImportModelDataLinkToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImportModelDataLinkToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents butManageLibrary As Button
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents PanelManageSymbolNote As Panel
+    Friend WithEvents Panel9 As Panel
+    Friend WithEvents lblVersionSupportNote As Label
+    Friend WithEvents AddVisioSymbolToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents tsmCopyAllLink As ToolStripMenuItem
+    Friend WithEvents tsmPastAllLink As ToolStripMenuItem
+    Friend WithEvents SplitContainerSearchOptions As SplitContainer
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TxtModelCode As TextBox
+    Friend WithEvents cmbComponentType As ComboBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents btnSearch As Button
+    Friend WithEvents btnClear As Button
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents MonthCalendar1 As MonthCalendar
+    Friend WithEvents txtDate As TextBox
+    Friend WithEvents btnSelectDate As Button
+    Friend WithEvents ExColButtonDisplayProp As Button
+    Friend WithEvents butCloseCalender As Button
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents txtModelDescription As TextBox
+    Friend WithEvents Label7 As Label
+End Class

@@ -1,11 +1,11 @@
-Imports JalnoVikDataManger
+Imports HyDrawDataManger
 Imports System.Collections.ObjectModel
 Imports System.IO
 Imports System.Reflection
 
 Module MExplorer
     Public myLibrary As CLibraryList
-    Public oUtility As JalnoVikLibraryManager_Utility.CUtility
+    Public oUtility As HyDrawLibraryManager_Utility.CUtility
     ''' <summary>
     ''' Rows with ParentID 0 become roots, and rows with ParentID above 0 are hung under the
     ''' node whose NodeID matches. A child row may come before its parent's row. An error in the
@@ -21,7 +21,7 @@ Module MExplorer
         Dim DatabasePath As String = DataLibraryPath
         ' Created on first use so UseSQLLibrary can be read.
         If oUtility Is Nothing Then
-            oUtility = New JalnoVikLibraryManager_Utility.CUtility
+            oUtility = New HyDrawLibraryManager_Utility.CUtility
         End If
         If oUtility.UseSQLLibrary = False Then
             ' In Access mode a missing database file leaves the tree cleared. In SQL mode the

@@ -21,6 +21,26 @@ Partial Public Class SymbolLibraryUI
     Private oIsDeleted As Boolean
     Private oResManager As ResManager
     Private strSelectedmodelCode As String
+    Private mvarEditSymbolOnly As Boolean
+    Private mvarIsVISIOVersion As Boolean
+    Private ChildLibrarygNames As List(Of String)
+
+    Public Sub New()
+        InitializeComponent()
+        oResManager = New ResManager
+    End Sub
+
+    ''' <summary>
+    ''' Set by the host: True only in a Visio edition, which shows the Visio symbol commands.
+    ''' </summary>
+    Public Property IsVISIOVersion() As Boolean
+        Get
+            Return mvarIsVISIOVersion
+        End Get
+        Set(ByVal Value As Boolean)
+            mvarIsVISIOVersion = Value
+        End Set
+    End Property
 
     Friend WithEvents TreeViewHyDwExplorer As System.Windows.Forms.TreeView
     Friend WithEvents ListViewHyDwExplorer As System.Windows.Forms.ListView
@@ -33,7 +53,7 @@ Partial Public Class SymbolLibraryUI
     Friend WithEvents cmboLibrary As System.Windows.Forms.ComboBox
     Friend WithEvents EditModelProperties1 As HyDrawDataManger.EditModelProperties
 
-    Private Sub ListViewHyDwExplorer_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListViewHyDwExplorer_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewHyDwExplorer.SelectedIndexChanged
         If ListViewHyDwExplorer.SelectedItems.Count = 0 Then
             tsbEditSymbolProp.Enabled = False
             tsbDeleteSymbol.Enabled = False
@@ -53,7 +73,7 @@ Partial Public Class SymbolLibraryUI
             ListViewHyDwExplorer_Click(Nothing, Nothing)
         End If
     End Sub
-    Private Sub dgvLinkedModels_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgvLinkedModels_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvLinkedModels.DataSourceChanged
 
         ' Delete-link is only ever disabled here. Row selection is what enables it again.
         If dgvLinkedModels.DataSource Is Nothing Then
@@ -64,7 +84,7 @@ Partial Public Class SymbolLibraryUI
         End If
 
     End Sub
-    Private Sub dgvLinkedModels_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub dgvLinkedModels_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvLinkedModels.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Delete-link is offered only when a row is selected, and the menu appears only when
             ' the grid has data.
@@ -78,9 +98,9 @@ Partial Public Class SymbolLibraryUI
             End If
         End If
     End Sub
-    Private Sub dgvLinkedModels_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvLinkedModels_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLinkedModels.RowLeave
     End Sub
-    Private Sub dgvLinkedModels_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgvLinkedModels_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvLinkedModels.SelectionChanged
         ' Pending edits for the previously shown model are saved before the panel is cleared.
         ' Reversing these two lines would drop those edits.
         SaveModelDataChanges()
@@ -112,7 +132,7 @@ Partial Public Class SymbolLibraryUI
             End If
         End If
     End Sub
-    Private Sub tsbLinksModel_ButtonClick(sender As Object, e As EventArgs) Handles tsmLinkExistingModel.Click
+    Private Sub tsbLinksModel_ButtonClick(sender As Object, e As EventArgs) Handles tsmLinkExistingModel.Click, tsbLinkModel.ButtonClick, LinkAnExistingModeldropdwn.Click
         Dim strSymbolPath As String = String.Empty
         Dim strSymbolType As String = String.Empty
         Dim strComponentType As String = String.Empty
@@ -173,7 +193,7 @@ Partial Public Class SymbolLibraryUI
         XHyDrawGenData = Nothing
     End Sub
 
-    Private Sub SymbolLibraryUI_Load(sender As Object, e As EventArgs)
+    Private Sub SymbolLibraryUI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The expand/collapse handler runs once so the properties area starts in that handler's
         ' state.
         ExColButtonDisplayProp_Click(ExColButtonDisplayProp, Nothing)
@@ -199,7 +219,7 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
-    Private Sub CreateNewFolder(sender As Object, e As EventArgs) Handles tsmAddNewFolder.Click
+    Private Sub CreateNewFolder(sender As Object, e As EventArgs) Handles tsmAddNewFolder.Click, tsbCreateNewFolder.Click
         Dim oNewTree As TreeNode
         FNewUserMenuItem.SetResourceManager(oResManager)
         Dim frmFolder As New FNewUserMenuItem
@@ -222,7 +242,7 @@ Partial Public Class SymbolLibraryUI
         End If
 
     End Sub
-    Private Sub RenameFolder(sender As Object, e As EventArgs) Handles tsmRenameFolder.Click
+    Private Sub RenameFolder(sender As Object, e As EventArgs) Handles tsmRenameFolder.Click, tsbRenameFolder.Click
         FEditUserMenuItem.SetResourceManager(oResManager)
         Dim frmFolder As New FEditUserMenuItem(TreeViewHyDwExplorer.SelectedNode.Text)
 
@@ -242,7 +262,7 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
-    Private Sub tsbCreateNewModelAndLink_Click(sender As Object, e As EventArgs) Handles tsmCreateNewModelLink.Click
+    Private Sub tsbCreateNewModelAndLink_Click(sender As Object, e As EventArgs) Handles tsmCreateNewModelLink.Click, tsbCreateNewModelAndLink.Click
         Dim strSymbolPath As String = String.Empty
         Dim strSymbolType As String = String.Empty
         Dim strComponentType As String = String.Empty
@@ -286,7 +306,7 @@ Partial Public Class SymbolLibraryUI
     ''' The choice is persisted first, then component types are reloaded, then the database is
     ''' switched.
     ''' </summary>
-    Private Sub cmboLibrary_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmboLibrary_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmboLibrary.SelectedIndexChanged
         SelectedLibrary = cmboLibrary.Text
         SaveselectedLibrary(SelectedLibrary)
         populateComponentType()
@@ -307,7 +327,7 @@ Partial Public Class SymbolLibraryUI
         Dim xHydrawGenData As New HyDrawGenData("", Nothing)
         Return xHydrawGenData.GetDefaultLibrary()
     End Function
-    Private Sub tsbDeleteFolder_Click(sender As Object, e As EventArgs) Handles tsmDeleteFolder.Click
+    Private Sub tsbDeleteFolder_Click(sender As Object, e As EventArgs) Handles tsmDeleteFolder.Click, tsbDeleteFolder.Click
         oIsDeleted = True
         If TreeViewHyDwExplorer.SelectedNode Is Nothing = False Then
             If MsgBox(oResManager.GetString("AreYouSureYouWantToDeleteTheFolder") & " " & TreeViewHyDwExplorer.SelectedNode.Text & " " &
@@ -342,7 +362,7 @@ Partial Public Class SymbolLibraryUI
         xLibrariesData.Dispose()
         xLibrariesData = Nothing
     End Sub
-    Private Sub tsbDeleteLink_Click(sender As Object, e As EventArgs) Handles tsmDeleteLink.Click
+    Private Sub tsbDeleteLink_Click(sender As Object, e As EventArgs) Handles tsmDeleteLink.Click, tsbDeleteLink.Click
         oIsDeleted = True
         If dgvLinkedModels.SelectedRows.Count > 0 Then
             If MsgBox(oResManager.GetString("ModelLinkWillBeDeletedPermanentlyClickOkToContinue"), MsgBoxStyle.OkCancel, DIALOUGEMESSAGE) = MsgBoxResult.Ok Then
@@ -373,7 +393,7 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
-    Private Sub tbsSaveData_ButtonClick(sender As Object, e As EventArgs)
+    Private Sub tbsSaveData_ButtonClick(sender As Object, e As EventArgs) Handles tbsSaveData.ButtonClick
         If dgvLinkedModels.SelectedRows.Count > 0 Then
             Dim strModelCode As String = dgvLinkedModels(0, dgvLinkedModels.SelectedRows(0).Index).Value
             Dim XComponentData As New ComponentData("", Nothing)
@@ -389,7 +409,7 @@ Partial Public Class SymbolLibraryUI
         End If
 
     End Sub
-    Private Sub tbsSaveAsNewModel_Click(sender As Object, e As EventArgs)
+    Private Sub tbsSaveAsNewModel_Click(sender As Object, e As EventArgs) Handles tbsSaveAsNewModel.Click
         Dim intModelID As Integer
         ' SaveAsNewModel fills intModelID. The new model is then linked to the current symbol in
         ' the parent library when there is one.
@@ -409,7 +429,7 @@ Partial Public Class SymbolLibraryUI
         End If
 
     End Sub
-    Private Sub tsbDeleteSymbol_Click(sender As Object, e As EventArgs) Handles tsmDeleteSymbol.Click
+    Private Sub tsbDeleteSymbol_Click(sender As Object, e As EventArgs) Handles tsmDeleteSymbol.Click, tsbDeleteSymbol.Click
         oIsDeleted = True
         Dim oListViewItem As ListViewItem = Nothing
         If ListViewHyDwExplorer.SelectedItems.Count > 0 Then
@@ -496,7 +516,7 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
-    Private Sub tsbAddNewSymbol_ButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles tsmAddNewSymbol.Click
+    Private Sub tsbAddNewSymbol_ButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles tsmAddNewSymbol.Click, tsbAddNewSymbol.ButtonClick
         If TreeViewHyDwExplorer.SelectedNode Is Nothing = True Then
             MsgBox(oResManager.GetString("SelectFolderToAddSymbol"), MsgBoxStyle.OkOnly, Me.ParentForm.Text)
             Exit Sub
@@ -504,7 +524,7 @@ Partial Public Class SymbolLibraryUI
         End If
 
     End Sub
-    Private Sub tsbBuildNewSymbol_Click(sender As Object, e As EventArgs) Handles tsmBuildNewSymbol.Click
+    Private Sub tsbBuildNewSymbol_Click(sender As Object, e As EventArgs) Handles tsmBuildNewSymbol.Click, tsbBuildNewSymbol.Click
 
     End Sub
     Private Sub tsbEditSymbolProp_ButtonClick(sender As Object, e As EventArgs) Handles tsmEditSymbol.Click
@@ -536,7 +556,7 @@ Partial Public Class SymbolLibraryUI
     ''' The drag data carries either a ListViewItem, which moves a symbol into a folder, or a
     ''' TreeNode, which moves a folder under another folder.
     ''' </summary>
-    Private Sub TreeViewHyDwExplorer_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub TreeViewHyDwExplorer_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeViewHyDwExplorer.DragDrop
         Try
             Dim strLibraryPath As String = String.Empty
             Dim strDatabasePath As String = String.Empty
@@ -600,14 +620,14 @@ Partial Public Class SymbolLibraryUI
         End Try
 
     End Sub
-    Private Sub TreeViewHyDwExplorer_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub TreeViewHyDwExplorer_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeViewHyDwExplorer.DragEnter
         ' Every drag is accepted as a move, whatever data it carries.
         e.Effect = DragDropEffects.Move
     End Sub
-    Private Sub TreeViewHyDwExplorer_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TreeViewHyDwExplorer_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeViewHyDwExplorer.DragLeave
         DragSelectedNode.ImageIndex = 0
     End Sub
-    Private Sub TreeViewHyDwExplorer_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub TreeViewHyDwExplorer_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeViewHyDwExplorer.DragOver
         Dim p As New Point(e.X, e.Y)
         Dim targetPoint As System.Drawing.Point = TreeViewHyDwExplorer.PointToClient(p)
         Dim targetNode As TreeNode = TreeViewHyDwExplorer.GetNodeAt(targetPoint)

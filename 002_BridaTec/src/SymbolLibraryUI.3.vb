@@ -17,7 +17,7 @@ Partial Public Class SymbolLibraryUI
     ''' open folder icon when selected or a closed one otherwise, then the text. Nodes whose bounds
     ''' start at X 0 get neither icon nor text.
     ''' </summary>
-    Private Sub TreeViewHyDwExplorer_DrawNode(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawTreeNodeEventArgs)
+    Private Sub TreeViewHyDwExplorer_DrawNode(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawTreeNodeEventArgs) Handles TreeViewHyDwExplorer.DrawNode
         Dim bounds As Rectangle = e.Node.Bounds
         If e.Node.IsSelected Then
             ' The highlight starts 35 pixels right of the node bounds, leaving the glyph and
@@ -97,7 +97,7 @@ Partial Public Class SymbolLibraryUI
     ''' <summary>
     ''' The dragged node object itself is the drag data, and only a move is offered.
     ''' </summary>
-    Private Sub TreeViewHyDwExplorer_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs)
+    Private Sub TreeViewHyDwExplorer_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles TreeViewHyDwExplorer.ItemDrag
         TreeViewHyDwExplorer.DoDragDrop(e.Item, DragDropEffects.Move)
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class SymbolLibraryUI
     ''' disables the folder commands. Move commands are enabled for any hit node here; only the
     ''' right-click path in MouseUp narrows them by sibling position.
     ''' </summary>
-    Private Sub TreeViewHyDwExplorer_Mousedown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeViewHyDwExplorer_Mousedown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewHyDwExplorer.MouseDown
         Dim targetNode As TreeNode = TreeViewHyDwExplorer.GetNodeAt(e.X, e.Y)
         TreeViewHyDwExplorer.SelectedNode = targetNode
         If targetNode Is Nothing Then
@@ -126,7 +126,7 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
-    Private Sub TreeViewHyDwExplorer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeViewHyDwExplorer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeViewHyDwExplorer.MouseUp
         If e.Button = MouseButtons.Right Then
             Dim targetNode As TreeNode = TreeViewHyDwExplorer.GetNodeAt(e.X, e.Y)
             TreeViewHyDwExplorer.SelectedNode = targetNode
@@ -175,7 +175,7 @@ Partial Public Class SymbolLibraryUI
             ContextMenuFolder.Show(TreeViewHyDwExplorer, New Point(e.X, e.Y))
         End If
     End Sub
-    Private Sub tsbConfigureDCValve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmConfigureAddDCValeSymbol.Click
+    Private Sub tsbConfigureDCValve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmConfigureAddDCValeSymbol.Click, tsbConfigureDCValve.Click
         Dim oResult As Boolean
         Dim AppName As String
         Dim LibPath As String = String.Empty
@@ -343,7 +343,7 @@ Partial Public Class SymbolLibraryUI
 #End Region
 
 #Region "Manage Library"
-    Private Sub tbsSaveDataDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbsSaveDataDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbsSaveDataDropDown.Click
         saveModelData(True)
     End Sub
     ''' <summary>
@@ -609,7 +609,7 @@ Partial Public Class SymbolLibraryUI
     Private Sub TxtModelCode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtModelCode.TextChanged, txtModelDescription.TextChanged
         enableOrDisableSearch()
     End Sub
-    Private Sub TreeViewHyDwExplorer_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs)
+    Private Sub TreeViewHyDwExplorer_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeViewHyDwExplorer.NodeMouseClick
 
         ' A single click on a node with children selects it and toggles its expansion.
         If e.Node.Nodes.Count > 0 And e.Clicks = 1 Then

@@ -129,7 +129,7 @@ Partial Public Class SymbolLibraryUI
 
     End Sub
 
-    Private Sub SplitContnrMain_Leave(sender As Object, e As EventArgs)
+    Private Sub SplitContnrMain_Leave(sender As Object, e As EventArgs) Handles SplitContnrMain.Leave
 
         SplitContainerSearchOptions.Panel2Collapsed = False
 
@@ -161,7 +161,7 @@ Partial Public Class SymbolLibraryUI
 
     End Sub
 
-    Private Sub SymbolLibraryUI_Disposed(sender As Object, e As EventArgs)
+    Private Sub SymbolLibraryUI_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         ' Releases the panel's data layer once, when the control is disposed.
         If oDataLayer IsNot Nothing Then
             oDataLayer.Dispose()

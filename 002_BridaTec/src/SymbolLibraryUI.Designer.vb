@@ -1,6 +1,48 @@
 Partial Class SymbolLibraryUI
     Inherits System.Windows.Forms.UserControl
 
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents SplitContnrMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainerListView As System.Windows.Forms.SplitContainer
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents PanelLibrary As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents PanelListView As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents PanelCompWHeader As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents tbFolders As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbSymols As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbLinkedModels As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbCreateNewFolder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AddNewSymbolDrpDwn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbBuildNewSymbol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbConfigureDCValve As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinkAnExistingModeldropdwn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbCreateNewModelAndLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbsSaveDataDropDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbsSaveAsNewModel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbsSaveData As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LabelInsertTo As System.Windows.Forms.Label
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

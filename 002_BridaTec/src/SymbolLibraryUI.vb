@@ -197,6 +197,13 @@ Partial Public Class SymbolLibraryUI
         End If
     End Sub
 
+    Private Const TVM_SETEXTENDEDSTYLE As Integer = &H112C
+    Private Const TVS_EX_DOUBLEBUFFER As Integer = &H4
+
+    <DllImport("user32.dll")>
+    Private Shared Function SendMessageA(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+    End Function
+
     Private Sub UpdateExtendedStyles()
         Dim exStyles As Integer = 0
 
@@ -362,7 +369,7 @@ Partial Public Class SymbolLibraryUI
     End Sub
 
 
-    Private Sub TreeViewHyDwExplorer_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeViewHyDwExplorer_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeViewHyDwExplorer.AfterSelect
         If e.Node Is Nothing Then
             tsbMoveDown.Enabled = False
             tsbMoveUp.Enabled = False
@@ -404,10 +411,10 @@ Partial Public Class SymbolLibraryUI
 
         End If
     End Sub
-    Private Sub TreeViewHyDwExplorer_BeforeSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeViewHyDwExplorer_BeforeSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeViewHyDwExplorer.BeforeSelect
     End Sub
 
-    Private Sub ListViewHyDwExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListViewHyDwExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewHyDwExplorer.Click
         'Show Tooltip and load linked Model if any
         Dim mSelectedItem As ListViewItem
         Try
@@ -593,7 +600,7 @@ Partial Public Class SymbolLibraryUI
     End Sub
 
     'Drag and drop listview items
-    Private Sub ListViewHyDwExplorer_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ListViewHyDwExplorer_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListViewHyDwExplorer.DragDrop
         ' Check that there are listviewitems to paste
         Dim InsertAt As Integer = ListViewHyDwExplorer.InsertionMark.Index
         ' An index of -1 means the pointer was not near any item, so nothing moves.
@@ -642,11 +649,11 @@ Partial Public Class SymbolLibraryUI
         ldata = Nothing
 
     End Sub
-    Private Sub ListViewHyDwExplorer_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub ListViewHyDwExplorer_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles ListViewHyDwExplorer.DragEnter
         e.Effect = e.AllowedEffect
     End Sub
 
-    Private Sub ListViewHyDwExplorer_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs)
+    Private Sub ListViewHyDwExplorer_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles ListViewHyDwExplorer.DragOver
         ' Find the nearest index to the dragged over position
         Dim nearestIndex = ListViewHyDwExplorer.InsertionMark.NearestIndex(ListViewHyDwExplorer.PointToClient(New Point(e.X, e.Y)))
 
@@ -664,14 +671,14 @@ Partial Public Class SymbolLibraryUI
         ListViewHyDwExplorer.InsertionMark.Index = nearestIndex
     End Sub
 
-    Private Sub ListViewHyDwExplorer_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs)
+    Private Sub ListViewHyDwExplorer_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles ListViewHyDwExplorer.ItemDrag
         ' Clear the dragged over item
         ListViewHyDwExplorer.InsertionMark.Index = -1
 
         ' Do the dragging
         ListViewHyDwExplorer.DoDragDrop(e.Item, DragDropEffects.Move)
     End Sub
-    Private Sub ListViewHyDwExplorer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListViewHyDwExplorer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewHyDwExplorer.MouseUp
         Dim mListViewItem As ListViewItem = ListViewHyDwExplorer.GetItemAt(e.X, e.Y)
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' A right-click on empty space disables the item commands, but the menu is still

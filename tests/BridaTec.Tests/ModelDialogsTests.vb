@@ -14,7 +14,8 @@ Public Class ModelDialogsTests
 
     <Fact>
     Public Sub EditedModelIsSavedAndSavedAsNew()
-        Using Library As New TestLibrary, Edit As New EditModelProperties
+        TestLibrary.NewRoot()
+        Using Edit As New EditModelProperties
             Dim ID As Integer = AddModel("M1", "Valve")
             Edit.ShowModelProperties("M1")
             Assert.False(Edit.IsAnyChange())
@@ -44,63 +45,60 @@ Public Class ModelDialogsTests
 
     <Fact>
     Public Sub NewModelIsCreatedAndEmptyOrTakenCodeRefused()
-        Using Library As New TestLibrary
-            AddModel("M1", "Valve")
-            fAddNewModelProperties.SetResourceManager(New ResManager)
-            Dim Form As New fAddNewModelProperties(1, "Valve", False)
-            Form.Show()
-            Dim Seen As New List(Of String)
-            For Each Code As String In {"", "m1", "NEW1"}
-                Form.EditModelProperties1.TextModelCode.Text = Code
-                Seen.AddRange(Modal.Answering(DialogResult.OK, Sub() Form.ButtonOK.PerformClick()))
-            Next
-            Assert.Equal({"Enter the model code", "The model code already exists. Enter a different model code."}, Seen)
-            Assert.Equal(DialogResult.OK, Form.DialogResult)
-            Using oComp As New ComponentData
-                Assert.Equal(oComp.getModelCodeIDbyModelCode("NEW1"), Form.NewModelID)
-            End Using
+        TestLibrary.NewRoot()
+        AddModel("M1", "Valve")
+        fAddNewModelProperties.SetResourceManager(New ResManager)
+        Dim Form As New fAddNewModelProperties(1, "Valve", False)
+        Form.Show()
+        Dim Seen As New List(Of String)
+        For Each Code As String In {"", "m1", "NEW1"}
+            Form.EditModelProperties1.TextModelCode.Text = Code
+            Seen.AddRange(Modal.Answering(DialogResult.OK, Sub() Form.ButtonOK.PerformClick()))
+        Next
+        Assert.Equal({"Enter the model code", "The model code already exists. Enter a different model code."}, Seen)
+        Assert.Equal(DialogResult.OK, Form.DialogResult)
+        Using oComp As New ComponentData
+            Assert.Equal(oComp.getModelCodeIDbyModelCode("NEW1"), Form.NewModelID)
         End Using
     End Sub
 
     <Fact>
     Public Sub ChosenModelIsLinkedToSymbol()
-        Using Library As New TestLibrary
-            AddModel("M1", "Valve")
-            AddModel("M2", "Valve")
-            AddModel("P1", "Pump")
-            AddSymbolDataLink.SetResourceManager(New ResManager)
-            Using Form As New AddSymbolDataLink("Hydraulic", "Hydraulic", "Valve", "Symbol1", False)
-                Form.Show()
-                Assert.Equal(2, Form.DataGridViewModels.Rows.Count)
-                Form.DataGridViewModels.ClearSelection()
-                Form.DataGridViewModels.Rows(1).Selected = True
-                Form.ButtonOK.PerformClick()
-            End Using
-            Using oComp As New ComponentData, oGen As New HyDrawGenData
-                Dim Links As DataTable = oComp.GetModelDataLinkedToSymbol("Symbol1", oGen.GetLibraryID("Hydraulic"))
-                Assert.Equal("M2", Links.Rows.Cast(Of DataRow).Single().Item("ModelCode"))
-            End Using
+        TestLibrary.NewRoot()
+        AddModel("M1", "Valve")
+        AddModel("M2", "Valve")
+        AddModel("P1", "Pump")
+        AddSymbolDataLink.SetResourceManager(New ResManager)
+        Using Form As New AddSymbolDataLink("Hydraulic", "Miscellaneous Symbols", "Valve", "Symbol1", False)
+            Form.Show()
+            Assert.Equal(2, Form.DataGridViewModels.Rows.Count)
+            Form.DataGridViewModels.ClearSelection()
+            Form.DataGridViewModels.Rows(1).Selected = True
+            Form.ButtonOK.PerformClick()
+        End Using
+        Using oComp As New ComponentData, oGen As New HyDrawGenData
+            Dim Links As DataTable = oComp.GetModelDataLinkedToSymbol("Symbol1", oGen.GetLibraryID("Miscellaneous Symbols"))
+            Assert.Equal("M2", Links.Rows.Cast(Of DataRow).Single().Item("ModelCode"))
         End Using
     End Sub
 
     <Fact>
     Public Sub WorkbookRowsBecomeModels()
-        Using Library As New TestLibrary
-            Dim Workbook As String = IO.Path.Combine(Library.Folder, "Models.xlsx")
-            WriteWorkbook(Workbook, {"Model Code", "Description", "Manufacturer", "Flow"}, {"X1", "First", "Maker", "40"}, {"X2", "Second", "Maker", "60"})
-            HyDraw_ImportModelData.ImportfromExcel.SetResourceManager(New ResManager)
-            Using Form As New HyDraw_ImportModelData.ImportfromExcel(1, "Pump", True, True)
-                Assert.Null(Form.NewModelCodeIDArray())
-                Form.Show()
-                Form.TextFileName.Text = Workbook
-                Form.ButtonOK.PerformClick()
-                Dim IDs() As Integer = Form.NewModelCodeIDArray()
-                Using oComp As New ComponentData
-                    Assert.Equal({oComp.getModelCodeIDbyModelCode("X1"), oComp.getModelCodeIDbyModelCode("X2")}, IDs)
-                    Assert.Equal("Second", oComp.GetModelByModelCode("X2").Rows(0).Item("Description"))
-                    Assert.Equal(oComp.GetCompTypeIDFromCompType("Pump", 1), CInt(oComp.GetModelByModelCode("X2").Rows(0).Item("ComponentTypeID")))
-                    Assert.Equal("60", oComp.GetModelProperties(IDs(1)).Rows(0).Item("PropertyValue"))
-                End Using
+        Dim Root As String = TestLibrary.NewRoot()
+        Dim Workbook As String = IO.Path.Combine(Root, "Models.xlsx")
+        WriteWorkbook(Workbook, {"Model Code", "Description", "Manufacturer", "Flow"}, {"X1", "First", "Maker", "40"}, {"X2", "Second", "Maker", "60"})
+        HyDraw_ImportModelData.ImportfromExcel.SetResourceManager(New ResManager)
+        Using Form As New HyDraw_ImportModelData.ImportfromExcel(1, "Pump", True, True)
+            Assert.Null(Form.NewModelCodeIDArray())
+            Form.Show()
+            Form.TextFileName.Text = Workbook
+            Form.ButtonOK.PerformClick()
+            Dim IDs() As Integer = Form.NewModelCodeIDArray()
+            Using oComp As New ComponentData
+                Assert.Equal({oComp.getModelCodeIDbyModelCode("X1"), oComp.getModelCodeIDbyModelCode("X2")}, IDs)
+                Assert.Equal("Second", oComp.GetModelByModelCode("X2").Rows(0).Item("Description"))
+                Assert.Equal(oComp.GetCompTypeIDFromCompType("Pump", 1), CInt(oComp.GetModelByModelCode("X2").Rows(0).Item("ComponentTypeID")))
+                Assert.Equal("60", oComp.GetModelProperties(IDs(1)).Rows(0).Item("PropertyValue"))
             End Using
         End Using
     End Sub
@@ -129,26 +127,17 @@ Public Class ModelDialogsTests
 
     <Fact>
     Public Sub OldDataFolderIsMigrated()
-        Using Library As New TestLibrary
-            Dim Root As String = IO.Path.Combine(Library.Folder, "Old")
-            IO.Directory.CreateDirectory(Root & "\Data")
-            IO.File.WriteAllBytes(Root & "\Data\HyDrawData.mdb", New Byte() {})
-            IO.Directory.CreateDirectory(Root & "\Symbol Library\Miscellaneous Symbols")
-            IO.Directory.CreateDirectory(Root & "\SubSystems\MenuData")
-            IO.File.WriteAllBytes(Root & "\SubSystems\MenuData\SubsystemData.mdb", New Byte() {})
-            fSetLibraryPath.SetResourceManager(New ResManager)
-            Using Form As New fSetLibraryPath
-                Form.Show()
-                Form.TextCompDataPath.Text = Root & "\Data"
-                Form.TextLibraryDataPath.Text = Root & "\Symbol Library"
-                Form.TextStackDataPath.Text = Root & "\SubSystems"
-                Dim Seen As List(Of String) = Modal.Answering(Sub() Form.OK_Button.PerformClick(), Sub(Shown) CType(Shown, MigrateDatabase).ButtonOK.PerformClick())
-                Assert.Equal({"Migrate Data"}, Seen)
-            End Using
-            Using oComp As New ComponentData(Root & "\Data", Nothing)
-                Assert.True(oComp.isDataAlreadyMigratedIn700)
-                Assert.Equal(0, oComp.GetModelByModelCode("M1").Rows.Count)
-            End Using
+        Dim Data As String = IO.Path.Combine(TestLibrary.NewRoot(), "Data")
+        ' Data of an older version: tables the 7.00 data layer needs are missing.
+        TestLibrary.Execute(IO.Path.Combine(Data, "HyDrawData.mdb"), "DROP TABLE DataVersion; DROP TABLE ModelProperties")
+        fSetLibraryPath.SetResourceManager(New ResManager)
+        Using Form As New fSetLibraryPath
+            Form.Show()
+            Assert.Equal({"Migrate Data"}, Modal.Answering(Sub() Form.OK_Button.PerformClick(), Sub(Shown) CType(Shown, MigrateDatabase).ButtonOK.PerformClick()))
+        End Using
+        Using oComp As New ComponentData(Data, Nothing)
+            Assert.True(oComp.isDataAlreadyMigratedIn700)
+            Assert.Equal(0, oComp.GetModelProperties(1).Rows.Count)
         End Using
     End Sub
 End Class

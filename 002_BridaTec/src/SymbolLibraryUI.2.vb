@@ -632,6 +632,7 @@ Partial Public Class SymbolLibraryUI
         Dim targetPoint As System.Drawing.Point = TreeViewHyDwExplorer.PointToClient(p)
         Dim targetNode As TreeNode = TreeViewHyDwExplorer.GetNodeAt(targetPoint)
         TreeViewHyDwExplorer.SelectedNode = targetNode ' Selects the node to let the user see where the drop will take place
+        DragSelectedNode = targetNode
         NodeSelectedProgramatcally = True
     End Sub
 

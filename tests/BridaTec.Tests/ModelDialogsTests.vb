@@ -106,7 +106,7 @@ Public Class ModelDialogsTests
     ''' <summary>
     ''' A one-sheet .xlsx of inline strings, the first row the column names.
     ''' </summary>
-    Private Shared Sub WriteWorkbook(ByVal Path As String, ByVal ParamArray Rows()() As String)
+    Friend Shared Sub WriteWorkbook(ByVal Path As String, ByVal ParamArray Rows()() As String)
         Dim Rel As String = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
         Dim Parts As New Dictionary(Of String, XElement) From {
             {"_rels/.rels", <Relationships xmlns="http://schemas.openxmlformats.org/package/2006/relationships"><Relationship Id="r1" Type=<%= Rel & "/officeDocument" %> Target="xl/workbook.xml"/></Relationships>},

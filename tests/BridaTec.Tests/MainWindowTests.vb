@@ -1,0 +1,200 @@
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports HyDrawDataManger
+
+''' <summary>
+''' The jobs of the main window, through SymbolLibraryUI as FMain hosts it, on library data made
+''' here: the library "Miscellaneous Symbols" with folders Valves (child Check) and Pumps, symbols
+''' V1 and V2 in Valves and P1 in Pumps with their GIFs, models M1 (linked to V1) and M2, and the
+''' child library "Child Lib" with one folder.
+''' </summary>
+Public Class MainWindowTests
+    Implements IDisposable
+
+    Private Const Misc As String = "Miscellaneous Symbols"
+    Private ReadOnly Root As String = TestLibrary.NewRoot()
+    Private ReadOnly MiscDb As String = Path.Combine(Root, "Symbol Library", Misc, "MenuData", Misc & ".mdb")
+    Private ReadOnly Main As FMain
+    Private ReadOnly UI As SymbolLibraryUI
+
+    Public Sub New()
+        TestLibrary.Execute(MiscDb, "INSERT INTO MenuItems (NodeName, ParentID, DisplayOrder) VALUES ('Valves', 0, 1), ('Pumps', 0, 2), ('Check', 1, 1);" &
+            "INSERT INTO Symbols (DrawingName, NodeID, Path, ApplicationID, ComponentTypeID, DateCreated, DateModified, DisplayOrder) VALUES " &
+            "('V1', 1, 'Valves', 1, 1, '2026-01-05', '2026-01-05', 0), ('V2', 1, 'Valves', 1, 1, '2026-01-05', '2026-01-05', 1), ('P1', 2, 'Pumps', 1, 2, '2026-03-01', '2026-03-01', 0)")
+        For Each Symbol As String In {"Valves V1", "Valves V2", "Pumps P1"}
+            Dim Part() As String = Symbol.Split(" "c)
+            Dim Folder As String = Path.Combine(Root, "Symbol Library", Misc, "Symbols", Part(0), Part(0) & "gif")
+            Directory.CreateDirectory(Folder)
+            Using Drawing As New Bitmap(8, 8)
+                Drawing.Save(Path.Combine(Folder, Part(1) & ".gif"), ImageFormat.Gif)
+            End Using
+        Next
+        TestLibrary.Execute(Path.Combine(Root, "Data", "HyDrawData.mdb"),
+            "INSERT INTO Models (ModelCode, Description, Manufacturer, ApplicationID, ComponentTypeID) VALUES ('M1', 'Valve one', 'Acme', 1, 1), ('M2', 'Valve two', 'Acme', 1, 1);" &
+            "INSERT INTO ModelSymbolLinks (ModelCodeID, DrawingName, LibraryID) VALUES (1, 'V1', 1);" &
+            "INSERT INTO Libraries (LibraryName, DatabaseName, LibraryPath, IsUserData, ParentLibraryID) VALUES ('Child Lib', 'Child Lib.mdb', 'Miscellaneous Symbols', 1, 1)")
+        Dim ChildDb As String = Path.Combine(Root, "Symbol Library", "Child Lib", "MenuData", "Child Lib.mdb")
+        Directory.CreateDirectory(Path.GetDirectoryName(ChildDb))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "SymbolLibraryTemplate.mdb"), ChildDb)
+        TestLibrary.Execute(ChildDb, "INSERT INTO MenuItems (NodeName, ParentID, DisplayOrder) VALUES ('Imported', 0, 1)")
+        MExplorer.myLibrary = New CLibraryList
+        Main = New FMain
+        Main.Show()
+        UI = Main.SymbolLibraryUI1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Close()
+        Main.Dispose()
+    End Sub
+
+    Private Function Names(ByVal Nodes As TreeNodeCollection) As String
+        Return String.Join(",", Nodes.Cast(Of TreeNode).Select(Function(N) N.Text & If(N.Nodes.Count > 0, "(" & Names(N.Nodes) & ")", "")))
+    End Function
+
+    Private Function Shown() As String
+        Return String.Join(",", UI.ListViewHyDwExplorer.Items.Cast(Of ListViewItem).Select(Function(Item) Path.GetFileNameWithoutExtension(CStr(Item.Tag).Replace("\", "/"))))
+    End Function
+
+    Private Function Folder(ByVal Name As String) As TreeNode
+        Return UI.TreeViewHyDwExplorer.Nodes.Cast(Of TreeNode).Concat(UI.TreeViewHyDwExplorer.Nodes.Cast(Of TreeNode).SelectMany(Function(N) N.Nodes.Cast(Of TreeNode))).First(Function(N) N.Text = Name)
+    End Function
+
+    Private Sub OpenFolder(ByVal Name As String)
+        UI.TreeViewHyDwExplorer.SelectedNode = Folder(Name)
+    End Sub
+
+    ''' <summary>
+    ''' The folders (name:parent) and symbols (name:folder) stored in a library database.
+    ''' </summary>
+    Private Shared Function Stored(ByVal Database As String) As String
+        Using Data As New LibrariesData(Database)
+            Dim Folders As DataTable = Data.GetMenuData()
+            Dim Text As String = String.Join(",", Folders.Rows.Cast(Of DataRow).Select(Function(Row) Row("NodeName") & ":" & Row("ParentID")))
+            For Each Row As DataRow In Folders.Rows
+                Text &= ";" & String.Join(",", Data.GetSymbolListForNodeID(Row("NodeID")).Rows.Cast(Of DataRow).Select(Function(S) S("DrawingName")))
+            Next
+            Return Text
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs a command whose dialog Answer fills in and closes.
+    ''' </summary>
+    Private Shared Function Run(ByVal Command As Action, ByVal Answer As Action(Of Form)) As List(Of String)
+        Return Modal.Answering(Command, Answer)
+    End Function
+
+    ''' <summary>
+    ''' Drags Data over the tree from the selected folder to a folder and drops it there.
+    ''' </summary>
+    Private Sub Drop(ByVal Data As Object, ByVal Target As TreeNode)
+        Dim Tree As TreeView = UI.TreeViewHyDwExplorer
+        For Each Stage In {("OnDragEnter", Tree.SelectedNode), ("OnDragOver", Tree.SelectedNode), ("OnDragOver", Target), ("OnDragDrop", Target)}
+            Dim At As Point = Tree.PointToScreen(Stage.Item2.Bounds.Location + New Size(3, 3))
+            Dim Args As New DragEventArgs(New DataObject(Data), 0, At.X, At.Y, DragDropEffects.Move, DragDropEffects.Move)
+            GetType(TreeView).GetMethod(Stage.Item1, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree, {Args})
+        Next
+    End Sub
+
+    Private Function LinkedModels() As String
+        Return String.Join(",", UI.dgvLinkedModels.Rows.Cast(Of DataGridViewRow).Select(Function(Row) CStr(Row.Cells(0).Value)))
+    End Function
+
+    Private Sub SelectSymbol(ByVal Name As String)
+        UI.ListViewHyDwExplorer.Items.Cast(Of ListViewItem).First(Function(Item) CStr(Item.Tag).EndsWith(Name & ".gif")).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingALibraryDrawsItsTreeAndIsPreselectedNextTime()
+        Assert.Equal(Misc, UI.cmboLibrary.Text)
+        Assert.Equal("Valves(Check),Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal({"Pump", "Valve"}, UI.cmbComponentType.Items.Cast(Of DataRowView).Select(Function(Row) CStr(Row(0))).OrderBy(Function(Name) Name))
+        UI.cmboLibrary.Text = "Child Lib"
+        Assert.Equal("Imported", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Using Again As New FMain
+            Again.Show()
+            Assert.Equal("Child Lib", Again.SymbolLibraryUI1.cmboLibrary.Text)
+            Again.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpeningAFolderShowsItsSymbolsAndSelectingOneItsLinks()
+        OpenFolder("Valves")
+        Assert.Equal("V1,V2", Shown())
+        SelectSymbol("V1")
+        Assert.Equal("V1", Clipboard.GetText())
+        Assert.Equal("M1", LinkedModels())
+        SelectSymbol("V2")
+        Assert.Equal(0, UI.dgvLinkedModels.Rows.Count)
+        Assert.True(UI.lblResultStatus.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub NewFolderGoesUnderTheSelectedFolder()
+        OpenFolder("Pumps")
+        Run(Sub() UI.tsbCreateNewFolder.PerformClick(),
+            Sub(Dialog)
+                CType(Dialog, FNewUserMenuItem).TextBoxNodeName.Text = "Gears"
+                CType(Dialog, FNewUserMenuItem).ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("Valves(Check),Pumps(Gears)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves:0,Pumps:0,Check:1,Gears:2;V1,V2;P1;;", Stored(MiscDb))
+    End Sub
+
+    <Fact>
+    Public Sub RenamedFolderKeepsItsNewName()
+        OpenFolder("Pumps")
+        Run(Sub() UI.tsbRenameFolder.PerformClick(),
+            Sub(Dialog)
+                CType(Dialog, FEditUserMenuItem).TextBoxName.Text = "Motors"
+                CType(Dialog, FEditUserMenuItem).ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("Valves(Check),Motors", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves:0,Motors:0,Check:1;V1,V2;P1;", Stored(MiscDb))
+    End Sub
+
+    <Fact>
+    Public Sub DeletedFolderTakesItsSubfoldersAndSymbols()
+        OpenFolder("Valves")
+        Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
+        Assert.Equal("Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Pumps:0;P1", Stored(MiscDb))
+    End Sub
+
+    <Fact>
+    Public Sub FolderMovesUpAndDownAndKeepsItsPlace()
+        OpenFolder("Pumps")
+        UI.tsbMoveUp.PerformClick()
+        Assert.Equal("Pumps,Valves(Check)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Using Reloaded As New TreeView
+            PopulateDefaultTreeView(Reloaded, Misc)
+            Assert.Equal("Pumps,Valves(Check)", Names(Reloaded.Nodes))
+        End Using
+        UI.tsbMoveDown.PerformClick()
+        Assert.Equal("Valves(Check),Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub DraggedSymbolsAndFoldersMoveAndThumbnailsReorder()
+        OpenFolder("Valves")
+        ' V2 dropped before V1 in the list.
+        UI.ListViewHyDwExplorer.InsertionMark.Index = 0
+        UI.ListViewHyDwExplorer.InsertionMark.AppearsAfterItem = False
+        Dim V2 As ListViewItem = UI.ListViewHyDwExplorer.Items(1)
+        UI.ListViewHyDwExplorer.GetType().GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(UI.ListViewHyDwExplorer, {New DragEventArgs(New DataObject(V2), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+        Assert.Equal("V2,V1", Shown())
+        Assert.Equal("Valves:0,Pumps:0,Check:1;V2,V1;P1;", Stored(MiscDb))
+        ' V1 onto Pumps.
+        Drop(UI.ListViewHyDwExplorer.Items(1), Folder("Pumps"))
+        Assert.Equal("V2", Shown())
+        ' Check onto Pumps; Valves onto its own child Check is refused.
+        Dim Seen As List(Of String) = Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Check"), Folder("Pumps")))
+        Assert.Equal("Valves,Pumps(Check)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        UI.TreeViewHyDwExplorer.ExpandAll()
+        Seen.AddRange(Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Pumps"), Folder("Check"))))
+        Assert.Equal({"Are you sure you want to move the Check folder?", "Are you sure you want to move the Pumps folder?", "A parent folder cannot move into its own child folder."}, Seen)
+        Assert.Equal("Valves:0,Pumps:0,Check:2;V2;P1,V1;", Stored(MiscDb))
+    End Sub
+End Class

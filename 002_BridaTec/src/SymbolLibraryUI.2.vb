@@ -336,7 +336,7 @@ Partial Public Class SymbolLibraryUI
                 ' Database rows for the whole subtree are deleted before the node leaves the tree,
                 ' because the recursion walks the node's children.
                 DeleteFolderAndContents(TreeViewHyDwExplorer.SelectedNode)
-                TreeViewHyDwExplorer.Nodes.Remove(TreeViewHyDwExplorer.SelectedNode)
+                TreeViewHyDwExplorer.SelectedNode.Remove()
             End If
         End If
 
@@ -468,8 +468,7 @@ Partial Public Class SymbolLibraryUI
                 'the physical file is kept and only the symbol name is deleted from the current library
                 If ParentLibraryDrawingNames Is Nothing = False Then
                     ' Files are removed only when the parent library does not use the same drawing
-                    ' name. When ParentLibraryDrawingNames is Nothing, no file is touched and only
-                    ' the database records are removed.
+                    ' name.
                     If ParentLibraryDrawingNames.Contains(strFileName) = False Then
                         Try
                             If File.Exists(strDrawingPath) = True Then

@@ -157,6 +157,9 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub DeletedFolderTakesItsSubfoldersAndSymbols()
+        OpenFolder("Check")
+        Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
+        Assert.Equal("Valves,Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
         OpenFolder("Valves")
         Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
         Assert.Equal("Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
@@ -196,5 +199,168 @@ Public Class MainWindowTests
         Seen.AddRange(Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Pumps"), Folder("Check"))))
         Assert.Equal({"Are you sure you want to move the Check folder?", "Are you sure you want to move the Pumps folder?", "A parent folder cannot move into its own child folder."}, Seen)
         Assert.Equal("Valves:0,Pumps:0,Check:2;V2;P1,V1;", Stored(MiscDb))
+    End Sub
+
+    <Fact>
+    Public Sub DeletedSymbolLosesItsRowLinksAndFiles()
+        OpenFolder("Valves")
+        SelectSymbol("V1")
+        Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteSymbol.PerformClick())
+        Assert.Equal("V2", Shown())
+        Assert.Equal("Valves:0,Pumps:0,Check:1;V2;P1;", Stored(MiscDb))
+        Assert.False(File.Exists(Path.Combine(Root, "Symbol Library", Misc, "Symbols", "Valves", "Valvesgif", "V1.gif")))
+        Using Links As New ComponentData
+            Assert.Equal(0, Links.GetModelDataLinkedToSymbol("V1", 1).Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SymbolAndFolderComponentTypesAreKept()
+        OpenFolder("Valves")
+        SelectSymbol("V2")
+        Dim Seen As List(Of String) = Run(Sub() UI.tsbEditSymbolProp.PerformClick(),
+            Sub(Dialog)
+                Dim Types As EditSymbolProperties = Dialog
+                Types.ComboBoxType.SelectedIndex = Types.ComboBoxType.FindStringExact("Cylinder")
+                Types.ButtonOK.PerformClick()
+            End Sub)
+        OpenFolder("Pumps")
+        Seen.AddRange(Run(Sub() UI.tsmEditComponentType.PerformClick(),
+            Sub(Dialog)
+                Dim Types As EditComponentType = Dialog
+                Types.ComboBoxType.SelectedIndex = Types.ComboBoxType.FindStringExact("Motor")
+                Types.ButtonOK.PerformClick()
+            End Sub))
+        Assert.Equal({"Edit Component Type", "Edit Component Type"}, Seen)
+        Using Data As New LibrariesData(MiscDb), Types As New ComponentData
+            Assert.Equal({"Valve", "Cylinder", "Motor"}, {"V1", "V2", "P1"}.Select(Function(Name) Types.GetCompTypeFromCompTypeID(Data.GetSymbolDetailsByDrawingName(Name).Rows(0)("ComponentTypeID"))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChildLibraryImportsParentSymbolsAndKeepsTheirFilesOnDelete()
+        UI.cmboLibrary.Text = "Child Lib"
+        OpenFolder("Imported")
+        Run(Sub() UI.tsImportSymbol.PerformClick(),
+            Sub(Dialog)
+                Dim Import As ImportSymbol = Dialog
+                Assert.Equal({"P1", "V1", "V2"}, Import.CheckedListBoxSymbols.Items.Cast(Of String))
+                Import.CheckedListBoxSymbols.SetItemChecked(1, True)
+                Import.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("V1", Shown())
+        Dim ChildDb As String = Path.Combine(Root, "Symbol Library", "Child Lib", "MenuData", "Child Lib.mdb")
+        Assert.Equal("Imported:0;V1", Stored(ChildDb))
+        SelectSymbol("V1")
+        Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteSymbol.PerformClick())
+        Assert.Equal("Imported:0;", Stored(ChildDb))
+        Assert.True(File.Exists(Path.Combine(Root, "Symbol Library", Misc, "Symbols", "Valves", "Valvesgif", "V1.gif")))
+    End Sub
+
+    <Fact>
+    Public Sub ModelsAreLinkedCreatedImportedAndUnlinked()
+        OpenFolder("Valves")
+        SelectSymbol("V2")
+        Run(Sub() UI.tsbLinkModel.PerformButtonClick(),
+            Sub(Dialog)
+                Dim Link As AddSymbolDataLink = Dialog
+                Link.DataGridViewModels.ClearSelection()
+                Link.DataGridViewModels.Rows(1).Selected = True
+                Link.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("M2", LinkedModels())
+        Run(Sub() UI.tsbCreateNewModelAndLink.PerformClick(),
+            Sub(Dialog)
+                Dim NewModel As fAddNewModelProperties = Dialog
+                NewModel.EditModelProperties1.TextModelCode.Text = "N1"
+                NewModel.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("M2,N1", LinkedModels())
+        Dim Workbook As String = Path.Combine(Root, "Models.xlsx")
+        ModelDialogsTests.WriteWorkbook(Workbook, {"Model Code", "Description", "Manufacturer"}, {"X1", "First", "Maker"}, {"X2", "Second", "Maker"})
+        Run(Sub() UI.ImportModelDataLinkToolStripMenuItem1.PerformClick(),
+            Sub(Dialog)
+                Dim Import As HyDraw_ImportModelData.ImportfromExcel = Dialog
+                Import.TextFileName.Text = Workbook
+                Import.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal("M2,N1,X1,X2", LinkedModels())
+        UI.dgvLinkedModels.CurrentCell = UI.dgvLinkedModels.Rows(0).Cells(0)
+        Modal.Answering(DialogResult.OK, Sub() UI.tsbDeleteLink.PerformClick())
+        Assert.Equal("N1,X1,X2", LinkedModels())
+        Using Links As New ComponentData
+            Assert.Equal({"N1", "X1", "X2"}, Links.GetModelDataLinkedToSymbol("V2", 1).Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row("ModelCode"))).OrderBy(Function(Code) Code))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LinkedModelIsEditedSavedSavedAsNewAndAskedAboutWhenLeft()
+        OpenFolder("Valves")
+        SelectSymbol("V1")
+        UI.dgvLinkedModels.CurrentCell = UI.dgvLinkedModels.Rows(0).Cells(0)
+        Assert.Equal("M1", UI.EditModelProperties1.TextModelCode.Text)
+        UI.EditModelProperties1.TextDescription.Text = "Saved"
+        UI.tbsSaveData.PerformButtonClick()
+        UI.dgvLinkedModels.CurrentCell = UI.dgvLinkedModels.Rows(0).Cells(0)
+        UI.EditModelProperties1.TextModelCode.Text = "M9"
+        UI.tbsSaveAsNewModel.PerformClick()
+        Assert.Equal("M1,M9", LinkedModels())
+        UI.dgvLinkedModels.CurrentCell = UI.dgvLinkedModels.Rows(1).Cells(0)
+        UI.EditModelProperties1.TextDescription.Text = "Asked"
+        Dim Seen As List(Of String) = Modal.Answering(DialogResult.Yes, Sub() SelectSymbol("V2"))
+        Assert.Equal({"Do you want to save changes of HyDraw Library Manager?"}, Seen)
+        Using Models As New ComponentData
+            Assert.Equal({"Saved", "Asked"}, {"M1", "M9"}.Select(Function(Code) CStr(Models.GetModelByModelCode(Code).Rows(0)("Description"))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchShowsMatchesWarnsPast1000AndSaysWhenNoneMatch()
+        UI.ExColButtonDisplayProp.PerformClick()
+        UI.cmbComponentType.SelectedIndex = UI.cmbComponentType.FindStringExact("Pump")
+        UI.btnSearch.PerformClick()
+        Assert.Equal("P1", Shown())
+        UI.btnClear.PerformClick()
+        UI.TxtModelCode.Text = "M1"
+        UI.btnSearch.PerformClick()
+        Assert.Equal("V1", Shown())
+        UI.TxtModelCode.Text = "None such"
+        Dim Seen As List(Of String) = Modal.Answering(DialogResult.OK, Sub() UI.btnSearch.PerformClick())
+        Assert.Equal("", Shown())
+        TestLibrary.Execute(MiscDb, "WITH RECURSIVE N(I) AS (SELECT 1 UNION ALL SELECT I + 1 FROM N WHERE I < 1001) " &
+            "INSERT INTO Symbols (DrawingName, NodeID, Path, DateModified) SELECT 'S' || I, 2, 'Pumps', '2025-06-02' FROM N")
+        UI.btnClear.PerformClick()
+        UI.MonthCalendar1.SetSelectionRange(New Date(2025, 6, 1), New Date(2025, 6, 3))
+        UI.txtDate.Text = "June 2025"
+        Seen.AddRange(Modal.Answering(DialogResult.OK, Sub() UI.btnSearch.PerformClick()))
+        Assert.Equal(1000, UI.ListViewHyDwExplorer.Items.Count)
+        Assert.Equal({"Search is complete. There is no result to display." & Environment.NewLine & "Change the search criteria and try again.",
+                      "There are 1001 symbols matching the search criteria." & Environment.NewLine & "The first 1000 items are displayed. Refine the search criteria for a more accurate result."}, Seen)
+    End Sub
+
+    <Fact>
+    Public Sub ManagedLibrariesAndNewPathsReloadTheLibraryList()
+        Run(Sub() UI.butManageLibrary.PerformClick(),
+            Sub(Dialog)
+                Dim Manage As fManageSymbolLibrary = Dialog
+                Manage.TextBoxLibraryName.Text = "Added"
+                Manage.ButtonAddNew.PerformClick()
+                Manage.ButtonCancel.PerformClick()
+            End Sub)
+        Assert.Contains("Added", UI.cmboLibrary.Items.Cast(Of String))
+        TestLibrary.Execute(Path.Combine(Root, "Data", "HyDrawData.mdb"), "INSERT INTO Libraries (LibraryName, DatabaseName, LibraryPath) VALUES ('Later', 'Later.mdb', 'Later')")
+        Run(Sub() Main.SetLibraryPathToolStripMenuItem.PerformClick(), Sub(Dialog) CType(Dialog, fSetLibraryPath).OK_Button.PerformClick())
+        Assert.Contains("Later", UI.cmboLibrary.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        Dim Version As String = Nothing
+        Run(Sub() Main.AboutToolStripMenuItem.PerformClick(),
+            Sub(Dialog)
+                Version = CType(Dialog, FAbout).LblVersion.Text
+                Dialog.Close()
+            End Sub)
+        Assert.StartsWith("Version ", Version)
     End Sub
 End Class

@@ -111,7 +111,7 @@ Partial Public Class SymbolLibraryUI
         ' While mvarUpdatingLinkedModelList is True, the grid is being refilled and no model is
         ' loaded. The delete button and properties panel stay disabled.
         If mvarUpdatingLinkedModelList = False Then
-            If dgvLinkedModels.CurrentRow.Index >= 0 Then
+            If dgvLinkedModels.CurrentRow IsNot Nothing AndAlso dgvLinkedModels.CurrentRow.Index >= 0 Then
                 tsbDeleteLink.Enabled = True
                 If dgvLinkedModels.SelectedRows.Count > 0 Then
                     ' Column 0 of the linked models grid holds the model code, and the delete and

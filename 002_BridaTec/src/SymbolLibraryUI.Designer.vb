@@ -246,7 +246,7 @@ Partial Class SymbolLibraryUI
         Me.TreeViewHyDwExplorer.Location = New System.Drawing.Point(0, 0)
         Me.TreeViewHyDwExplorer.Name = "TreeViewHyDwExplorer"
         Me.TreeViewHyDwExplorer.ShowLines = False
-        Me.TreeViewHyDwExplorer.ShowRootLines = False
+        Me.TreeViewHyDwExplorer.ShowRootLines = True
         Me.TreeViewHyDwExplorer.Size = New System.Drawing.Size(273, 371)
         Me.TreeViewHyDwExplorer.TabIndex = 2
         '

@@ -109,6 +109,8 @@ Public Class MainWindowTests
     Public Sub ChoosingALibraryDrawsItsTreeAndIsPreselectedNextTime()
         Assert.Equal(Misc, UI.cmboLibrary.Text)
         Assert.Equal("Valves(Check),Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        ' The owner-drawn tree draws no node whose bounds start at X 0.
+        Assert.NotEqual(0, Folder("Valves").Bounds.X)
         Assert.Equal({"Pump", "Valve"}, UI.cmbComponentType.Items.Cast(Of DataRowView).Select(Function(Row) CStr(Row(0))).OrderBy(Function(Name) Name))
         UI.cmboLibrary.Text = "Child Lib"
         Assert.Equal("Imported", Names(UI.TreeViewHyDwExplorer.Nodes))
@@ -126,6 +128,8 @@ Public Class MainWindowTests
         SelectSymbol("V1")
         Assert.Equal("V1", Clipboard.GetText())
         Assert.Equal("M1", LinkedModels())
+        UI.dgvLinkedModels.CurrentCell = UI.dgvLinkedModels.Rows(0).Cells(0)
+        Assert.Equal("Valve one", UI.EditModelProperties1.TextDescription.Text)
         SelectSymbol("V2")
         Assert.Equal(0, UI.dgvLinkedModels.Rows.Count)
         Assert.True(UI.lblResultStatus.Visible)

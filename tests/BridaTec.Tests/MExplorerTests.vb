@@ -6,7 +6,7 @@ Imports HyDrawDataManger
 Public Class MExplorerTests
     Private Const Misc As String = "Miscellaneous Symbols"
 
-    Private Shared Function Describe(ByVal Nodes As TreeNodeCollection) As String
+    Friend Shared Function Describe(ByVal Nodes As TreeNodeCollection) As String
         Return String.Join(",", Nodes.Cast(Of TreeNode).Select(Function(N) N.Text & If(N.Nodes.Count > 0, "(" & Describe(N.Nodes) & ")", "")))
     End Function
 

@@ -48,10 +48,6 @@ Public Class MainWindowTests
         Main.Dispose()
     End Sub
 
-    Private Function Names(ByVal Nodes As TreeNodeCollection) As String
-        Return String.Join(",", Nodes.Cast(Of TreeNode).Select(Function(N) N.Text & If(N.Nodes.Count > 0, "(" & Names(N.Nodes) & ")", "")))
-    End Function
-
     Private Function Shown() As String
         Return String.Join(",", UI.ListViewHyDwExplorer.Items.Cast(Of ListViewItem).Select(Function(Item) Path.GetFileNameWithoutExtension(CStr(Item.Tag).Replace("\", "/"))))
     End Function
@@ -79,13 +75,6 @@ Public Class MainWindowTests
     End Function
 
     ''' <summary>
-    ''' Runs a command whose dialog Answer fills in and closes.
-    ''' </summary>
-    Private Shared Function Run(ByVal Command As Action, ByVal Answer As Action(Of Form)) As List(Of String)
-        Return Modal.Answering(Command, Answer)
-    End Function
-
-    ''' <summary>
     ''' Drags Data over the tree from the selected folder to a folder and drops it there.
     ''' </summary>
     Private Sub Drop(ByVal Data As Object, ByVal Target As TreeNode)
@@ -108,12 +97,12 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ChoosingALibraryDrawsItsTreeAndIsPreselectedNextTime()
         Assert.Equal(Misc, UI.cmboLibrary.Text)
-        Assert.Equal("Valves(Check),Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves(Check),Pumps", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         ' The owner-drawn tree draws no node whose bounds start at X 0.
         Assert.NotEqual(0, Folder("Valves").Bounds.X)
         Assert.Equal({"Pump", "Valve"}, UI.cmbComponentType.Items.Cast(Of DataRowView).Select(Function(Row) CStr(Row(0))).OrderBy(Function(Name) Name))
         UI.cmboLibrary.Text = "Child Lib"
-        Assert.Equal("Imported", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Imported", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Using Again As New FMain
             Again.Show()
             Assert.Equal("Child Lib", Again.SymbolLibraryUI1.cmboLibrary.Text)
@@ -138,24 +127,24 @@ Public Class MainWindowTests
     <Fact>
     Public Sub NewFolderGoesUnderTheSelectedFolder()
         OpenFolder("Pumps")
-        Run(Sub() UI.tsbCreateNewFolder.PerformClick(),
+        Modal.Answering(Sub() UI.tsbCreateNewFolder.PerformClick(),
             Sub(Dialog)
                 CType(Dialog, FNewUserMenuItem).TextBoxNodeName.Text = "Gears"
                 CType(Dialog, FNewUserMenuItem).ButtonOK.PerformClick()
             End Sub)
-        Assert.Equal("Valves(Check),Pumps(Gears)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves(Check),Pumps(Gears)", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Assert.Equal("Valves:0,Pumps:0,Check:1,Gears:2;V1,V2;P1;;", Stored(MiscDb))
     End Sub
 
     <Fact>
     Public Sub RenamedFolderKeepsItsNewName()
         OpenFolder("Pumps")
-        Run(Sub() UI.tsbRenameFolder.PerformClick(),
+        Modal.Answering(Sub() UI.tsbRenameFolder.PerformClick(),
             Sub(Dialog)
                 CType(Dialog, FEditUserMenuItem).TextBoxName.Text = "Motors"
                 CType(Dialog, FEditUserMenuItem).ButtonOK.PerformClick()
             End Sub)
-        Assert.Equal("Valves(Check),Motors", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves(Check),Motors", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Assert.Equal("Valves:0,Motors:0,Check:1;V1,V2;P1;", Stored(MiscDb))
     End Sub
 
@@ -163,10 +152,10 @@ Public Class MainWindowTests
     Public Sub DeletedFolderTakesItsSubfoldersAndSymbols()
         OpenFolder("Check")
         Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
-        Assert.Equal("Valves,Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves,Pumps", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         OpenFolder("Valves")
         Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
-        Assert.Equal("Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Pumps", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Assert.Equal("Pumps:0;P1", Stored(MiscDb))
     End Sub
 
@@ -174,13 +163,13 @@ Public Class MainWindowTests
     Public Sub FolderMovesUpAndDownAndKeepsItsPlace()
         OpenFolder("Pumps")
         UI.tsbMoveUp.PerformClick()
-        Assert.Equal("Pumps,Valves(Check)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Pumps,Valves(Check)", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Using Reloaded As New TreeView
             PopulateDefaultTreeView(Reloaded, Misc)
-            Assert.Equal("Pumps,Valves(Check)", Names(Reloaded.Nodes))
+            Assert.Equal("Pumps,Valves(Check)", MExplorerTests.Describe(Reloaded.Nodes))
         End Using
         UI.tsbMoveDown.PerformClick()
-        Assert.Equal("Valves(Check),Pumps", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves(Check),Pumps", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
     End Sub
 
     <Fact>
@@ -198,7 +187,7 @@ Public Class MainWindowTests
         Assert.Equal("V2", Shown())
         ' Check onto Pumps; Valves onto its own child Check is refused.
         Dim Seen As List(Of String) = Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Check"), Folder("Pumps")))
-        Assert.Equal("Valves,Pumps(Check)", Names(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Valves,Pumps(Check)", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         UI.TreeViewHyDwExplorer.ExpandAll()
         Seen.AddRange(Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Pumps"), Folder("Check"))))
         Assert.Equal({"Are you sure you want to move the Check folder?", "Are you sure you want to move the Pumps folder?", "A parent folder cannot move into its own child folder."}, Seen)
@@ -222,14 +211,14 @@ Public Class MainWindowTests
     Public Sub SymbolAndFolderComponentTypesAreKept()
         OpenFolder("Valves")
         SelectSymbol("V2")
-        Dim Seen As List(Of String) = Run(Sub() UI.tsbEditSymbolProp.PerformClick(),
+        Dim Seen As List(Of String) = Modal.Answering(Sub() UI.tsbEditSymbolProp.PerformClick(),
             Sub(Dialog)
                 Dim Types As EditSymbolProperties = Dialog
                 Types.ComboBoxType.SelectedIndex = Types.ComboBoxType.FindStringExact("Cylinder")
                 Types.ButtonOK.PerformClick()
             End Sub)
         OpenFolder("Pumps")
-        Seen.AddRange(Run(Sub() UI.tsmEditComponentType.PerformClick(),
+        Seen.AddRange(Modal.Answering(Sub() UI.tsmEditComponentType.PerformClick(),
             Sub(Dialog)
                 Dim Types As EditComponentType = Dialog
                 Types.ComboBoxType.SelectedIndex = Types.ComboBoxType.FindStringExact("Motor")
@@ -245,7 +234,7 @@ Public Class MainWindowTests
     Public Sub ChildLibraryImportsParentSymbolsAndKeepsTheirFilesOnDelete()
         UI.cmboLibrary.Text = "Child Lib"
         OpenFolder("Imported")
-        Run(Sub() UI.tsImportSymbol.PerformClick(),
+        Modal.Answering(Sub() UI.tsImportSymbol.PerformClick(),
             Sub(Dialog)
                 Dim Import As ImportSymbol = Dialog
                 Assert.Equal({"P1", "V1", "V2"}, Import.CheckedListBoxSymbols.Items.Cast(Of String))
@@ -265,7 +254,7 @@ Public Class MainWindowTests
     Public Sub ModelsAreLinkedCreatedImportedAndUnlinked()
         OpenFolder("Valves")
         SelectSymbol("V2")
-        Run(Sub() UI.tsbLinkModel.PerformButtonClick(),
+        Modal.Answering(Sub() UI.tsbLinkModel.PerformButtonClick(),
             Sub(Dialog)
                 Dim Link As AddSymbolDataLink = Dialog
                 Link.DataGridViewModels.ClearSelection()
@@ -273,7 +262,7 @@ Public Class MainWindowTests
                 Link.ButtonOK.PerformClick()
             End Sub)
         Assert.Equal("M2", LinkedModels())
-        Run(Sub() UI.tsbCreateNewModelAndLink.PerformClick(),
+        Modal.Answering(Sub() UI.tsbCreateNewModelAndLink.PerformClick(),
             Sub(Dialog)
                 Dim NewModel As fAddNewModelProperties = Dialog
                 NewModel.EditModelProperties1.TextModelCode.Text = "N1"
@@ -282,7 +271,7 @@ Public Class MainWindowTests
         Assert.Equal("M2,N1", LinkedModels())
         Dim Workbook As String = Path.Combine(Root, "Models.xlsx")
         ModelDialogsTests.WriteWorkbook(Workbook, {"Model Code", "Description", "Manufacturer"}, {"X1", "First", "Maker"}, {"X2", "Second", "Maker"})
-        Run(Sub() UI.ImportModelDataLinkToolStripMenuItem1.PerformClick(),
+        Modal.Answering(Sub() UI.ImportModelDataLinkToolStripMenuItem1.PerformClick(),
             Sub(Dialog)
                 Dim Import As HyDraw_ImportModelData.ImportfromExcel = Dialog
                 Import.TextFileName.Text = Workbook
@@ -344,7 +333,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ManagedLibrariesAndNewPathsReloadTheLibraryList()
-        Run(Sub() UI.butManageLibrary.PerformClick(),
+        Modal.Answering(Sub() UI.butManageLibrary.PerformClick(),
             Sub(Dialog)
                 Dim Manage As fManageSymbolLibrary = Dialog
                 Manage.TextBoxLibraryName.Text = "Added"
@@ -353,14 +342,14 @@ Public Class MainWindowTests
             End Sub)
         Assert.Contains("Added", UI.cmboLibrary.Items.Cast(Of String))
         TestLibrary.Execute(Path.Combine(Root, "Data", "HyDrawData.mdb"), "INSERT INTO Libraries (LibraryName, DatabaseName, LibraryPath) VALUES ('Later', 'Later.mdb', 'Later')")
-        Run(Sub() Main.SetLibraryPathToolStripMenuItem.PerformClick(), Sub(Dialog) CType(Dialog, fSetLibraryPath).OK_Button.PerformClick())
+        Modal.Answering(Sub() Main.SetLibraryPathToolStripMenuItem.PerformClick(), Sub(Dialog) CType(Dialog, fSetLibraryPath).OK_Button.PerformClick())
         Assert.Contains("Later", UI.cmboLibrary.Items.Cast(Of String))
     End Sub
 
     <Fact>
     Public Sub AboutShowsTheVersion()
         Dim Version As String = Nothing
-        Run(Sub() Main.AboutToolStripMenuItem.PerformClick(),
+        Modal.Answering(Sub() Main.AboutToolStripMenuItem.PerformClick(),
             Sub(Dialog)
                 Version = CType(Dialog, FAbout).LblVersion.Text
                 Dialog.Close()

@@ -468,7 +468,8 @@ Partial Public Class SymbolLibraryUI
                 'the physical file is kept and only the symbol name is deleted from the current library
                 If ParentLibraryDrawingNames Is Nothing = False Then
                     ' Files are removed only when the parent library does not use the same drawing
-                    ' name.
+                    ' name. When ParentLibraryDrawingNames is Nothing, no file is touched and only
+                    ' the database records are removed.
                     If ParentLibraryDrawingNames.Contains(strFileName) = False Then
                         Try
                             If File.Exists(strDrawingPath) = True Then

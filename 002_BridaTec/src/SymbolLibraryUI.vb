@@ -147,7 +147,7 @@ Partial Public Class SymbolLibraryUI
                 tsbDeleteFolder.Enabled = False
                 tsbRenameFolder.Enabled = False
 
-                ' For a top-level library the parent name is empty, so this holds no names.
+                ' For a top-level library the parent name is empty, so this holds Nothing.
                 ParentLibraryDrawingNames = GetSymbolDrawingNames(mvarParentLibraryName)
 
             Else
@@ -252,7 +252,7 @@ Partial Public Class SymbolLibraryUI
     Private Function GetSymbolDrawingNames(ByVal LibraryName As String) As Microsoft.VisualBasic.Collection
         Dim ldata As HyDrawDataManger.LibrariesData
         If LibraryName = String.Empty Then
-            Return New Microsoft.VisualBasic.Collection
+            Return Nothing
         End If
 
         Dim mDataBasePath As String = String.Empty

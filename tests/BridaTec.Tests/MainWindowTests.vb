@@ -195,13 +195,13 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub DeletedSymbolLosesItsRowLinksAndFiles()
+    Public Sub DeletedSymbolLosesItsRowAndLinksButATopLevelLibraryKeepsItsFiles()
         OpenFolder("Valves")
         SelectSymbol("V1")
         Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteSymbol.PerformClick())
         Assert.Equal("V2", Shown())
         Assert.Equal("Valves:0,Pumps:0,Check:1;V2;P1;", Stored(MiscDb))
-        Assert.False(File.Exists(Path.Combine(Root, "Symbol Library", Misc, "Symbols", "Valves", "Valvesgif", "V1.gif")))
+        Assert.True(File.Exists(Path.Combine(Root, "Symbol Library", Misc, "Symbols", "Valves", "Valvesgif", "V1.gif")))
         Using Links As New ComponentData
             Assert.Equal(0, Links.GetModelDataLinkedToSymbol("V1", 1).Rows.Count)
         End Using

@@ -243,6 +243,9 @@ Partial Public Class SymbolLibraryUI
 
     End Sub
     Private Sub RenameFolder(sender As Object, e As EventArgs) Handles tsmRenameFolder.Click, tsbRenameFolder.Click
+        If TreeViewHyDwExplorer.SelectedNode Is Nothing Then
+            Exit Sub
+        End If
         FEditUserMenuItem.SetResourceManager(oResManager)
         Dim frmFolder As New FEditUserMenuItem(TreeViewHyDwExplorer.SelectedNode.Text)
 

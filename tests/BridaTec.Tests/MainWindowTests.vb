@@ -157,6 +157,9 @@ Public Class MainWindowTests
         Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
         Assert.Equal("Pumps", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
         Assert.Equal("Pumps:0;P1", Stored(MiscDb))
+        ' With the last folder gone no folder is selected, and Rename opens nothing.
+        Modal.Answering(DialogResult.Yes, Sub() UI.tsbDeleteFolder.PerformClick())
+        Assert.Empty(Modal.Answering(Sub() UI.tsbRenameFolder.PerformClick(), Sub(Dialog) Dialog.Close()))
     End Sub
 
     <Fact>

@@ -86,9 +86,9 @@ Public Class fSetLibraryPath
         Else
             TextCompDataPath.Text = FolderBrowserDialog1.SelectedPath
             Dim nsPath As String = FolderBrowserDialog1.SelectedPath
-            ' Keeps the parent folder with its trailing backslash, e.g. "C:\HyDraw Library\Data"
+            ' Keeps the parent folder with its trailing backslash or slash, e.g. "C:\HyDraw Library\Data"
             ' gives "C:\HyDraw Library\", so the siblings are looked up beside the data folder.
-            nsPath = nsPath.Substring(0, nsPath.LastIndexOf("\") + 1)
+            nsPath = nsPath.Substring(0, nsPath.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)
             If (System.IO.Directory.Exists(nsPath & "Symbol Library")) Then
                 TextLibraryDataPath.Text = nsPath & "Symbol Library"
             Else

@@ -38,4 +38,17 @@ Public Class StartTests
         Assert.Equal({"TextCompDataPath"}, Focused)
         Assert.Equal(Path.Combine(Root, "Data"), Utility.DataPath)
     End Sub
+
+    <Fact>
+    Public Sub BrowsingToTheDataFolderFillsInTheOtherTwo()
+        Dim Blank As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HyDraw Library")
+        fSetLibraryPath.SetResourceManager(New VestLocalization.ResManager)
+        Using Dialog As New fSetLibraryPath
+            Dialog.Show()
+            Dialog.TextCompDataPath.Text = Path.Combine(Blank, "Data")
+            Modal.Answering(DialogResult.OK, Sub() Dialog.CommandCompDataPathBrowse.PerformClick())
+            Assert.Equal({Path.Combine(Blank, "Data"), Path.Combine(Blank, "Symbol Library"), Path.Combine(Blank, "SubSystems")},
+                         {Dialog.TextCompDataPath.Text, Dialog.TextLibraryDataPath.Text, Dialog.TextStackDataPath.Text})
+        End Using
+    End Sub
 End Class

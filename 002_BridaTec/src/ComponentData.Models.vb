@@ -35,9 +35,8 @@ Namespace Global.HyDrawDataManger
         ''' The ID of the component type of this name in this application; 0 when there is none.
         ''' </summary>
         Public Function GetCompTypeIDFromCompType(ByVal ComponentType As String, ByVal ApplicationID As Integer) As Integer
-            Dim ID As Object = GetValue("SELECT ComponentTypeID FROM ComponentTypes " &
-                                        "WHERE ComponentTypeName = @p0 AND ApplicationID = @p1", ComponentType, ApplicationID)
-            Return If(ID Is Nothing, 0, CInt(ID))
+            Return If(GetValue("SELECT ComponentTypeID FROM ComponentTypes " &
+                               "WHERE ComponentTypeName = @p0 AND ApplicationID = @p1", ComponentType, ApplicationID), 0)
         End Function
 
         Public Sub UpdateModel(ByVal ModelCodeID As Integer, ByVal ModelCode As String, ByVal Description As String, ByVal Manufacturer As String)

@@ -116,14 +116,21 @@ Namespace Global.HyDrawDataManger
         End Sub
 
         ''' <summary>
+        ''' SQL mode: a library's folder, SQLSymbolLibrary\Name.
+        ''' </summary>
+        Private Shared Function SQLFolder(ByVal LibraryName As String) As String
+            Return New HyDrawLibraryManager_Utility.CUtility().SQLSymbolLibrary & "\" & LibraryName
+        End Function
+
+        ''' <summary>
         ''' SQL mode: a library's database, SQLSymbolLibrary\Name\Name.mdb.
         ''' </summary>
         Private Shared Function SQLDatabase(ByVal LibraryName As String) As String
-            Return New HyDrawLibraryManager_Utility.CUtility().SQLSymbolLibrary & "\" & LibraryName & "\" & LibraryName & ".mdb"
+            Return SQLFolder(LibraryName) & "\" & LibraryName & ".mdb"
         End Function
 
         Public Sub CreateNewSQLDatabase(ByVal LibraryName As String)
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(LocalPath(SQLDatabase(LibraryName))))
+            IO.Directory.CreateDirectory(LocalPath(SQLFolder(LibraryName)))
             SqliteConnection.CreateFile(LocalPath(SQLDatabase(LibraryName)))
         End Sub
 
@@ -142,16 +149,15 @@ Namespace Global.HyDrawDataManger
         End Sub
 
         Public Sub RenameDatabase(ByVal OldName As String, ByVal NewName As String)
-            Dim Root As String = New HyDrawLibraryManager_Utility.CUtility().SQLSymbolLibrary
-            IO.Directory.Move(Root & "\" & OldName, Root & "\" & NewName)
-            IO.File.Move(Root & "\" & NewName & "\" & OldName & ".mdb", SQLDatabase(NewName))
+            IO.Directory.Move(SQLFolder(OldName), SQLFolder(NewName))
+            IO.File.Move(SQLFolder(NewName) & "\" & OldName & ".mdb", SQLDatabase(NewName))
         End Sub
 
         ''' <summary>
         ''' Deletes the library's folder under SQLSymbolLibrary with its database.
         ''' </summary>
         Public Sub DeleteDatabase(ByVal LibraryName As String)
-            Dim Folder As String = New HyDrawLibraryManager_Utility.CUtility().SQLSymbolLibrary & "\" & LibraryName
+            Dim Folder As String = SQLFolder(LibraryName)
             If IO.Directory.Exists(Folder) Then
                 IO.Directory.Delete(Folder, True)
             End If

@@ -109,12 +109,7 @@ Public Class FEditLibrary
 
         ' Every exit below disposes HyGen before leaving.
         Dim HyGen As New HyDrawGenData("", Nothing)
-        If HyGen.isLibraryExist(LibraryName) = False Then
-            MsgBox(Msg, MsgBoxStyle.OkOnly, Me.Text)
-            HyGen.Dispose()
-            HyGen = Nothing
-            Exit Sub
-        End If
+        LibraryExist = HyGen.isLibraryExist(LibraryName)
 
         If LibraryExist = True Then
             MsgBox("Library name already exists. Enter different library name.", MsgBoxStyle.OkOnly, Me.Text)
@@ -133,8 +128,18 @@ Public Class FEditLibrary
             HyGen.Dispose()
             HyGen = Nothing
 
-            ' The folder is moved only after EditLibrary returns True and HyGen is disposed.
-            Directory.Move(LibStore & "\" & OldLibraryName, LibraryPath)
+            ' The folder is moved only after EditLibrary returns True and HyGen is disposed. When
+            ' it cannot be moved, the record goes back to the old name.
+            Try
+                Directory.Move(LibStore & "\" & OldLibraryName, LibraryPath)
+            Catch ex As Exception
+                HyGen = New HyDrawGenData("", Nothing)
+                HyGen.EditLibrary(LibraryID, OldLibraryName)
+                HyGen.Dispose()
+                HyGen = Nothing
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, Me.Text)
+                Exit Sub
+            End Try
 
             Me.Close()
             ' Setting the flag after Close still takes effect, because Close does not end this

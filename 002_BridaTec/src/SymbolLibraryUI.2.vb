@@ -598,9 +598,13 @@ Partial Public Class SymbolLibraryUI
                             targetNode.Nodes.Add(oTreeNode)
                             XLibrariesData.ChangeParentFolder(intFolderID, oTreeNode.Tag)
                         Else
-                            ' The move is refused when the target's direct parent is the dragged
-                            ' folder. Tags are trimmed before the comparison.
-                            If targetNode.Parent.Tag.ToString.Trim <> oTreeNode.Tag.ToString.Trim Then
+                            ' The move is refused when the dragged folder is the target's parent
+                            ' or any folder above it. Tags are trimmed before the comparison.
+                            Dim oAncestor As TreeNode = targetNode.Parent
+                            Do Until oAncestor Is Nothing OrElse oAncestor.Tag.ToString.Trim = oTreeNode.Tag.ToString.Trim
+                                oAncestor = oAncestor.Parent
+                            Loop
+                            If oAncestor Is Nothing Then
                                 oTreeNode.Remove()
                                 targetNode.Nodes.Add(oTreeNode)
                                 XLibrariesData.ChangeParentFolder(intFolderID, oTreeNode.Tag)
@@ -609,6 +613,7 @@ Partial Public Class SymbolLibraryUI
                                 XLibrariesData = Nothing
                                 DragSelectedNode.ImageIndex = 0
                                 Exit Sub
+                                XLibrariesData.Dispose()
                             End If
                         End If
                     End If

@@ -388,7 +388,7 @@ Partial Public Class SymbolLibraryUI
         Dim pSymbolName As String = oUtility.GetFileName(CStr(Me.dgvLinkedModels.Tag))
         pSymbolName = oUtility.GetFileNameWithOutExt(pSymbolName)
         Dim oStyle As New ComponentData()
-        Dim oData As DataTable = oStyle.GetModelDataLinkedToSymbol(pSymbolName, mvarCurrentLibraryID)
+        Dim oData As DataTable = oStyle.GetModelDataLinkedToSymbol(pSymbolName, If(mvarParentLibraryID > 0, mvarParentLibraryID, mvarCurrentLibraryID))
         ' With no linked rows the clipboard is left as it was.
         If oData.Rows.Count > 0 Then
             ' A private clipboard format name, read back only by the paste handler.
@@ -407,8 +407,7 @@ Partial Public Class SymbolLibraryUI
         If oData Is Nothing Then
             Exit Sub
         End If
-        ' Copy reads links by the current library ID, but paste writes them under the parent
-        ' library ID when one is set.
+        ' As copy reads them, links are written under the parent library ID when one is set.
         Dim LibraryIDTobeLinked As Integer = mvarCurrentLibraryID
         If mvarParentLibraryID > 0 Then
             LibraryIDTobeLinked = mvarParentLibraryID

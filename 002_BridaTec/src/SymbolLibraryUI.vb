@@ -168,7 +168,7 @@ Partial Public Class SymbolLibraryUI
 
                 ' In subsystem mode an empty library name falls back to a fixed library.
                 If mvarCurrentLibraryName.Trim = "" Then
-                    mvarCurrentLibraryName = "Subsystems"
+                    mvarCurrentLibraryName = "SubSystems"
                 End If
                 ListViewHyDwExplorer.Items.Clear()
                 MExplorer.PopulateDefaultTreeView(TreeViewHyDwExplorer, mvarCurrentLibraryName)

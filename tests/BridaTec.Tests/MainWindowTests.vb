@@ -195,6 +195,13 @@ Public Class MainWindowTests
         Seen.AddRange(Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Pumps"), Folder("Check"))))
         Assert.Equal({"Are you sure you want to move the Check folder?", "Are you sure you want to move the Pumps folder?", "A parent folder cannot move into its own child folder."}, Seen)
         Assert.Equal("Valves:0,Pumps:0,Check:2;V2;P1,V1;", Stored(MiscDb))
+        ' Valves onto Check; Pumps onto its grandchild Valves is refused.
+        Seen = Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Valves"), Folder("Check")))
+        UI.TreeViewHyDwExplorer.ExpandAll()
+        Seen.AddRange(Modal.Answering(DialogResult.Yes, Sub() Drop(Folder("Pumps"), Folder("Check").Nodes(0))))
+        Assert.Equal({"Are you sure you want to move the Valves folder?", "Are you sure you want to move the Pumps folder?", "A parent folder cannot move into its own child folder."}, Seen)
+        Assert.Equal("Pumps(Check(Valves))", MExplorerTests.Describe(UI.TreeViewHyDwExplorer.Nodes))
+        Assert.Equal("Pumps:0,Check:2,Valves:3;P1,V1;;V2", Stored(MiscDb))
     End Sub
 
     <Fact>

@@ -354,8 +354,7 @@ Module MExplorer
            "["c <> kChar And
            "]"c <> kChar And
            "{"c <> kChar And
-           "}"c <> kChar And
-           "/"c <> kChar Then
+           "}"c <> kChar Then
                 Return False
             End If
         End If

@@ -442,7 +442,7 @@ Partial Public Class SymbolLibraryUI
 
                 Dim oPath As String = oListViewItem.Tag
 
-                Dim strDrawingPath As String = oPath.Replace("gif", "vss")
+                Dim strDrawingPath As String = System.Text.RegularExpressions.Regex.Replace(oPath, "gif(\\[^\\]*\.)gif$", "vss$1vss")
 
                 ' The bare file name, e.g. "Valve" from C:\Lib\Valve.gif, is the key used by the
                 ' database and by ParentLibraryDrawingNames.
@@ -479,7 +479,7 @@ Partial Public Class SymbolLibraryUI
                                 File.Delete(strDrawingPath)
                             End If
 
-                            strDrawingPath = strDrawingPath.Replace("vss", "dwg")
+                            strDrawingPath = System.Text.RegularExpressions.Regex.Replace(strDrawingPath, "vss(\\[^\\]*\.)vss$", "dwg$1dwg")
 
                             If File.Exists(strDrawingPath) = True Then
                                 File.Delete(strDrawingPath)

@@ -227,7 +227,7 @@ Public Class fManageSymbolLibrary
         Dim SourceDirectory As String
         Try
             SourceDirectory = Me.ListLibraries.Text
-            If TextBoxLibraryName.Text.Trim <> vbNullString Then
+            If SourceDirectory.Trim <> vbNullString Then
                 If oUtil Is Nothing Then
                     oUtil = New HyDrawLibraryManager_Utility.CUtility
                 End If

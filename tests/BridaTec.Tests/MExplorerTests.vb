@@ -76,10 +76,10 @@ Public Class MExplorerTests
 
     <Fact>
     Public Sub FolderNamesTakeLettersDigitsSpacesAndTheListedMarks()
-        For Each Key As Char In "aZ5 -._&()[]{}/" & Chr(8)
+        For Each Key As Char In "aZ5 -._&()[]{}" & Chr(8)
             Assert.True(IsValidCharaterForFolderName(Key), Key)
         Next
-        For Each Key As Char In "\*:?""<>|"
+        For Each Key As Char In "\/*:?""<>|"
             Assert.False(IsValidCharaterForFolderName(Key), Key)
         Next
     End Sub

@@ -36,8 +36,12 @@ Module MExplorer
         Dim Nodedic As New Dictionary(Of String, TreeNode)
         Dim treeList As New Collection
         Dim CLibrary As New LibrariesData(DatabasePath, String.Empty, Nothing)
-        Dim MainDatatable As DataTable = CLibrary.GetMenuData()
-        CLibrary.Dispose()
+        Dim MainDatatable As DataTable
+        Try
+            MainDatatable = CLibrary.GetMenuData()
+        Finally
+            CLibrary.Dispose()
+        End Try
         CLibrary = Nothing
         strSql = "ParentID=0"
         Dim NodeID, sParentID As String
@@ -399,6 +403,7 @@ Module MExplorer
                 ' missing file stores 0.
                 oCSymbolList.ImageWidth(i) = MyImage.Width
                 oCSymbolList.ImageHeight(i) = MyImage.Height
+                MyImage.Dispose()
                 ' Each side is capped at 256, the largest size an ImageList accepts. The
                 ' shared canvas takes the largest capped width and the largest capped height
                 ' over all symbols, and is never below 32.
@@ -467,12 +472,15 @@ Module MExplorer
 
                 g.DrawImage(MyImage, New Point(0, 0))
                 ImageList.Images.Add(bmp)
+                MyImage.Dispose()
+                g.Dispose()
                 Dim LvItemTest As New System.Windows.Forms.ListViewItem("", i)
-                LvItemTest.Tag = DrawingPathAndName
+                LvItemTest.Tag = If(StorDrawingNameInTag, DrawingName, DrawingPathAndName)
                 ListViewExplorer.Items.Add(LvItemTest)
             End If
         Next
-        ' Assigned only after every image has been added.
+        ' Assigned only after every image has been added; the list it replaces is released.
+        If ListViewExplorer.LargeImageList IsNot Nothing Then ListViewExplorer.LargeImageList.Dispose()
         ListViewExplorer.LargeImageList = ImageList
     End Sub
     Private Function RemoveWhiteSpaceFromImage(myImage As Image) As Bitmap
@@ -493,9 +501,11 @@ Module MExplorer
             ' is returned.
             Dim rect As New Rectangle(x1, y1, x2 - x1, y2 - y1)
             cropImage = BMP.Clone(rect, BMP.PixelFormat)
+            BMP.Dispose()
         Catch ex As Exception
             cropImage = BMP
         End Try
+        myImage.Dispose()
         Return cropImage
 
     End Function

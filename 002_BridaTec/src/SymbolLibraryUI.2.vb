@@ -328,7 +328,8 @@ Partial Public Class SymbolLibraryUI
     End Sub
     Private Function ReadDefaultLibrary() As String
         Dim xHydrawGenData As New HyDrawGenData("", Nothing)
-        Return xHydrawGenData.GetDefaultLibrary()
+        ReadDefaultLibrary = xHydrawGenData.GetDefaultLibrary()
+        xHydrawGenData.Dispose()
     End Function
     Private Sub tsbDeleteFolder_Click(sender As Object, e As EventArgs) Handles tsmDeleteFolder.Click, tsbDeleteFolder.Click
         oIsDeleted = True
@@ -516,6 +517,7 @@ Partial Public Class SymbolLibraryUI
             ' This menu item always opens the library database path, even in sub-system mode.
             Dim frmEditSymbolProperties As New EditSymbolProperties(strFileName, strDatabasePath, mvarCurrentLibraryID, mvarIsSubSystem)
             frmEditSymbolProperties.ShowDialog()
+            frmEditSymbolProperties.Dispose()
         End If
     End Sub
 
@@ -551,6 +553,7 @@ Partial Public Class SymbolLibraryUI
             EditSymbolProperties.SetResourceManager(oResManager)
             Dim frmEditSymbolProperties As New EditSymbolProperties(strFileName, strDatabasePath, mvarCurrentLibraryID, mvarIsSubSystem)
             frmEditSymbolProperties.ShowDialog()
+            frmEditSymbolProperties.Dispose()
         End If
 
     End Sub
@@ -610,10 +613,10 @@ Partial Public Class SymbolLibraryUI
                                 XLibrariesData.ChangeParentFolder(intFolderID, oTreeNode.Tag)
                             Else
                                 MsgBox(oResManager.GetString("ParentFolderCanNotMoveToItsOwnChildFolder"), MsgBoxStyle.Information, DIALOUGEMESSAGE)
+                                XLibrariesData.Dispose()
                                 XLibrariesData = Nothing
                                 DragSelectedNode.ImageIndex = 0
                                 Exit Sub
-                                XLibrariesData.Dispose()
                             End If
                         End If
                     End If

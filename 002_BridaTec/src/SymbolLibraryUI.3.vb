@@ -27,6 +27,7 @@ Partial Public Class SymbolLibraryUI
             Dim depth As Integer = bounds.Left
             Dim brush As SolidBrush = New SolidBrush(Color.LightSkyBlue)
             e.Graphics.FillRectangle(brush, bounds)
+            brush.Dispose()
             ' Only X is shifted back. Width keeps its extra 10, so a selected node's text
             ' rectangle below is 10 pixels wider than an unselected one's.
             bounds.X -= 35
@@ -46,7 +47,9 @@ Partial Public Class SymbolLibraryUI
                 Dim g As Graphics = Graphics.FromImage(img)
                 Dim hIcon As IntPtr = g.GetHdc
                 g.ReleaseHdc()
+                g.Dispose()
                 e.Graphics.DrawImage(img, pt)
+                img.Dispose()
                 Dim pt1 As New Point(bounds.Location.X + 17, bounds.Location.Y + 2)
                 Dim img1 As Image
                 If (e.Node.IsSelected) Then
@@ -57,7 +60,9 @@ Partial Public Class SymbolLibraryUI
                 g = Graphics.FromImage(img1)
                 hIcon = g.GetHdc
                 g.ReleaseHdc()
+                g.Dispose()
                 e.Graphics.DrawImage(img1, pt1)
+                img1.Dispose()
                 Dim fnt As Font = e.Node.NodeFont
                 If fnt Is Nothing Then
                     fnt = TreeViewHyDwExplorer.Font
@@ -332,11 +337,12 @@ Partial Public Class SymbolLibraryUI
                     PopulateLinkedModelsData(CStr(Me.dgvLinkedModels.Tag))
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, DIALOUGEMESSAGE)
             End Try
             objImportModelData = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, DIALOUGEMESSAGE)
         End Try
 
     End Sub

@@ -40,11 +40,14 @@ Partial Public Class SymbolLibraryUI
 
                 '1 fetch symbol data from library
                 Dim oSymbolDataLayer As New LibrariesData(lDatabasePath, String.Empty, Nothing)
-                Dim oNewTable As DataTable = oSymbolDataLayer.FetchDataTablebyDrawingNames(mHXARefSelectedSymbols)
-
-                ' The parent library's data layer is closed before the current library's is
-                ' opened, so only one is open at a time.
-                oSymbolDataLayer.Dispose()
+                Dim oNewTable As DataTable
+                Try
+                    oNewTable = oSymbolDataLayer.FetchDataTablebyDrawingNames(mHXARefSelectedSymbols)
+                Finally
+                    ' The parent library's data layer is closed before the current library's is
+                    ' opened, so only one is open at a time.
+                    oSymbolDataLayer.Dispose()
+                End Try
                 oSymbolDataLayer = Nothing
 
                 If oNewTable.Rows.Count > 0 Then
@@ -89,6 +92,7 @@ Partial Public Class SymbolLibraryUI
                 End If
             End If
         End If
+        frmImportSymbol.Dispose()
     End Sub
 
     ''' <summary>
@@ -191,6 +195,7 @@ Partial Public Class SymbolLibraryUI
             EditSymbolProperties.SetResourceManager(oResManager)
             Dim frmEditSymbolProperties As New EditSymbolProperties(lDrawingName, lDatabasePath, mvarCurrentLibraryID, mvarIsSubSystem)
             frmEditSymbolProperties.ShowDialog()
+            frmEditSymbolProperties.Dispose()
         End If
     End Sub
 End Class

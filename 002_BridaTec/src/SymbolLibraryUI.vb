@@ -650,7 +650,7 @@ Partial Public Class SymbolLibraryUI
 
     End Sub
     Private Sub ListViewHyDwExplorer_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles ListViewHyDwExplorer.DragEnter
-        e.Effect = e.AllowedEffect
+        If e.Data.GetDataPresent(GetType(ListViewItem)) Then e.Effect = e.AllowedEffect
     End Sub
 
     Private Sub ListViewHyDwExplorer_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles ListViewHyDwExplorer.DragOver

@@ -49,9 +49,11 @@ Public Class fSetLibraryPath
                 ' If migration is not confirmed, the form closes without saving any path, and the
                 ' caller sees Cancel.
                 If oMigrateDatabase.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                    oMigrateDatabase.Dispose()
                     Me.Close()
                     Exit Sub
                 End If
+                oMigrateDatabase.Dispose()
             End If
 
             '----Data Migration End

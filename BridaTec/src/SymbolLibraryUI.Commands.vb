@@ -18,7 +18,7 @@ Partial Public Class SymbolLibraryUI
     Private DragSelectedNode As TreeNode
     Private NodeSelectedProgramatcally As Boolean
     Private SearchedSymbolsViews As Boolean
-    Private oIsDeleted As Boolean
+    Private oModelChangesHandled As Boolean
     Private oResManager As ResManager
     Private strSelectedmodelCode As String
     Private mvarEditSymbolOnly As Boolean
@@ -119,7 +119,7 @@ Partial Public Class SymbolLibraryUI
                     strSelectedmodelCode = dgvLinkedModels.SelectedRows.Item(0).Cells(0).Value
                     EditModelProperties1.ShowModelProperties(strSelectedmodelCode)
                     SplitContainerLinkedModels.Panel2.Enabled = True
-                    oIsDeleted = False
+                    oModelChangesHandled = False
                 Else
                     EditModelProperties1.Clear()
                     tsbDeleteLink.Enabled = False
@@ -137,7 +137,7 @@ Partial Public Class SymbolLibraryUI
         Dim strSymbolType As String = String.Empty
         Dim strComponentType As String = String.Empty
         Dim strDatabasePath As String = String.Empty
-        Dim oDatabaseFileName As String = String.Empty
+        Dim strDataLibrary As String = String.Empty
         Dim strLibraryName As String
         strLibraryName = mvarCurrentLibraryName
         ' A library with a parent (mvarParentLibraryID > 0) keeps its symbol data and model links
@@ -145,7 +145,7 @@ Partial Public Class SymbolLibraryUI
         If mvarParentLibraryID > 0 Then
             strLibraryName = mvarParentLibraryName
         End If
-        MExplorer.GetDatabaseNamebyLibraryName(strLibraryName, oDatabaseFileName, strDatabasePath)
+        MExplorer.GetDatabaseNamebyLibraryName(strLibraryName, strDataLibrary, strDatabasePath)
 
         GetSymbolDetailsByDrawingName(strDatabasePath, dgvLinkedModels.Tag, strSymbolPath, strSymbolType, strComponentType)
         AddSymbolDataLink.SetResourceManager(oResManager)
@@ -164,24 +164,24 @@ Partial Public Class SymbolLibraryUI
         Dim XHyDrawGenData As New HyDrawGenData("", Nothing)
         Dim XComponentData As New ComponentData("", Nothing)
         Dim XLibrariesData As New LibrariesData(strDatabasePath, String.Empty, Nothing)
-        Dim X As DataTable = XLibrariesData.GetSymbolDetailsByDrawingName(strDrawingName)
+        Dim dtSymbolDetails As DataTable = XLibrariesData.GetSymbolDetailsByDrawingName(strDrawingName)
         ' The libraries connection is released as soon as the DataTable is filled, since the loop
         ' reads only the table.
         XLibrariesData.Dispose()
         XLibrariesData = Nothing
-        For i As Integer = 0 To X.Rows.Count - 1
+        For i As Integer = 0 To dtSymbolDetails.Rows.Count - 1
             Try
-                strPath = X.Rows(i).Item("Path")
+                strPath = dtSymbolDetails.Rows(i).Item("Path")
             Catch ex As Exception
                 strPath = ""
             End Try
             Try
-                strSymbolType = XHyDrawGenData.GetApplicationName(X.Rows(i).Item("ApplicationID"))
+                strSymbolType = XHyDrawGenData.GetApplicationName(dtSymbolDetails.Rows(i).Item("ApplicationID"))
             Catch ex As Exception
                 strSymbolType = ""
             End Try
             Try
-                strComponentType = XComponentData.GetCompTypeFromCompTypeID(X.Rows(i).Item("ComponentTypeID"))
+                strComponentType = XComponentData.GetCompTypeFromCompTypeID(dtSymbolDetails.Rows(i).Item("ComponentTypeID"))
             Catch ex As Exception
                 strComponentType = ""
             End Try
@@ -220,7 +220,7 @@ Partial Public Class SymbolLibraryUI
     End Sub
 
     Private Sub CreateNewFolder(sender As Object, e As EventArgs) Handles tsmAddNewFolder.Click, tsbCreateNewFolder.Click
-        Dim oNewTree As TreeNode
+        Dim oNewNode As TreeNode
         FNewUserMenuItem.SetResourceManager(oResManager)
         Dim frmFolder As New FNewUserMenuItem
         If TreeViewHyDwExplorer.SelectedNode Is Nothing = False Then
@@ -232,13 +232,13 @@ Partial Public Class SymbolLibraryUI
 
             ' A ParentNodeID of zero or less places the new folder at the root of the tree.
             If frmFolder.ParentNodeID > 0 Then
-                oNewTree = TreeViewHyDwExplorer.SelectedNode.Nodes.Add(frmFolder.TextBoxNodeName.Text)
+                oNewNode = TreeViewHyDwExplorer.SelectedNode.Nodes.Add(frmFolder.TextBoxNodeName.Text)
             Else
-                oNewTree = TreeViewHyDwExplorer.Nodes.Add(frmFolder.TextBoxNodeName.Text)
+                oNewNode = TreeViewHyDwExplorer.Nodes.Add(frmFolder.TextBoxNodeName.Text)
             End If
             ' The folder ID is stored in Tag. Delete, rename and drag-and-drop all read folder
             ' identity from it.
-            oNewTree.Tag = frmFolder.NodeID
+            oNewNode.Tag = frmFolder.NodeID
         End If
 
     End Sub
@@ -270,7 +270,7 @@ Partial Public Class SymbolLibraryUI
         Dim strSymbolType As String = String.Empty
         Dim strComponentType As String = String.Empty
         Dim strDatabasePath As String = String.Empty
-        Dim oDatabaseFileName As String = String.Empty
+        Dim strDataLibrary As String = String.Empty
         Dim intApplicationID As Integer
         Dim intLibraryID As Integer
         Dim strLibraryName As String
@@ -282,7 +282,7 @@ Partial Public Class SymbolLibraryUI
             strLibraryName = mvarParentLibraryName
             intLibraryID = mvarParentLibraryID
         End If
-        MExplorer.GetDatabaseNamebyLibraryName(strLibraryName, oDatabaseFileName, strDatabasePath)
+        MExplorer.GetDatabaseNamebyLibraryName(strLibraryName, strDataLibrary, strDatabasePath)
         GetSymbolDetailsByDrawingName(strDatabasePath, dgvLinkedModels.Tag, strSymbolPath, strSymbolType, strComponentType)
 
         Dim XHyDrawGenData As New HyDrawGenData("", Nothing)
@@ -332,7 +332,7 @@ Partial Public Class SymbolLibraryUI
         xHydrawGenData.Dispose()
     End Function
     Private Sub tsbDeleteFolder_Click(sender As Object, e As EventArgs) Handles tsmDeleteFolder.Click, tsbDeleteFolder.Click
-        oIsDeleted = True
+        oModelChangesHandled = True
         If TreeViewHyDwExplorer.SelectedNode Is Nothing = False Then
             If MsgBox(oResManager.GetString("AreYouSureYouWantToDeleteTheFolder") & " " & TreeViewHyDwExplorer.SelectedNode.Text & " " &
                       oResManager.GetString("AndItsContents"), MsgBoxStyle.YesNo, DIALOUGEMESSAGE) = MsgBoxResult.Yes Then
@@ -359,15 +359,15 @@ Partial Public Class SymbolLibraryUI
         strDatabasePath = MExplorer.GetDataBasePathByLibraryName(mvarCurrentLibraryName)
         Dim xLibrariesData As New LibrariesData(strDatabasePath, String.Empty, Nothing)
 
-        Dim strSymbolLibraryName As String
-        strSymbolLibraryName = MExplorer.GetSymbolLibraryPathByLibraryName(mvarCurrentLibraryName)
+        Dim strSymbolLibraryPath As String
+        strSymbolLibraryPath = MExplorer.GetSymbolLibraryPathByLibraryName(mvarCurrentLibraryName)
         ' Node.Tag holds the folder ID given to the node when it was created.
-        xLibrariesData.DeleteFolderAndSymbol(Node.Tag, strSymbolLibraryName, mvarCurrentLibraryName)
+        xLibrariesData.DeleteFolderAndSymbol(Node.Tag, strSymbolLibraryPath, mvarCurrentLibraryName)
         xLibrariesData.Dispose()
         xLibrariesData = Nothing
     End Sub
     Private Sub tsbDeleteLink_Click(sender As Object, e As EventArgs) Handles tsmDeleteLink.Click, tsbDeleteLink.Click
-        oIsDeleted = True
+        oModelChangesHandled = True
         If dgvLinkedModels.SelectedRows.Count > 0 Then
             If MsgBox(oResManager.GetString("ModelLinkWillBeDeletedPermanentlyClickOkToContinue"), MsgBoxStyle.OkCancel, DIALOUGEMESSAGE) = MsgBoxResult.Ok Then
 
@@ -407,7 +407,7 @@ Partial Public Class SymbolLibraryUI
 
             ' The grid is reloaded only after a successful save so it shows the stored values.
             If EditModelProperties1.SaveModel(intModelID, True) = True Then
-                oIsDeleted = True
+                oModelChangesHandled = True
                 PopulateLinkedModelsData(dgvLinkedModels.Tag)
             End If
         End If
@@ -428,13 +428,13 @@ Partial Public Class SymbolLibraryUI
 
             XComponentData.Dispose()
             XComponentData = Nothing
-            oIsDeleted = True
+            oModelChangesHandled = True
             PopulateLinkedModelsData(dgvLinkedModels.Tag)
         End If
 
     End Sub
     Private Sub tsbDeleteSymbol_Click(sender As Object, e As EventArgs) Handles tsmDeleteSymbol.Click, tsbDeleteSymbol.Click
-        oIsDeleted = True
+        oModelChangesHandled = True
         Dim oListViewItem As ListViewItem = Nothing
         If ListViewHyDwExplorer.SelectedItems.Count > 0 Then
             If MsgBox(oResManager.GetString("AreYouSureYouWantToDeleteTheSelectedSymbol"), MsgBoxStyle.YesNo, DIALOUGEMESSAGE) = MsgBoxResult.Yes Then
@@ -574,7 +574,7 @@ Partial Public Class SymbolLibraryUI
             Dim targetNode As TreeNode = TreeViewHyDwExplorer.GetNodeAt(targetPoint)
             ' Folder IDs are compared as strings here, since the Tag values are read into a
             ' String.
-            Dim intFolderID As String = targetNode.Tag
+            Dim strFolderID As String = targetNode.Tag
             Dim oCSymbolList = New CSymbolList
             Dim strDrawingPath As String = String.Empty
             Dim oFileName As String
@@ -586,20 +586,20 @@ Partial Public Class SymbolLibraryUI
                 oFileName = MExplorer.oUtility.GetFileNameWithOutExt(oFileName)
                 ' Only the symbol's folder is changed in the database. The item leaves the current
                 ' list because it no longer belongs to the shown folder.
-                XLibrariesData.UpdateSymbolFolder(oFileName, intFolderID)
+                XLibrariesData.UpdateSymbolFolder(oFileName, strFolderID)
                 ListViewHyDwExplorer.Items.Remove(oListViewItem)
                 System.Threading.Thread.Sleep(100)
             ElseIf oTreeNode Is Nothing = False Then
 
                 ' Dropping a folder onto itself does nothing.
-                If intFolderID <> oTreeNode.Tag Then
+                If strFolderID <> oTreeNode.Tag Then
                     If MsgBox(oResManager.GetString("AreYouSureYouWantToMoveThe") & " " & oTreeNode.Text & " " & oResManager.GetString("Folder"), MsgBoxStyle.YesNo, DIALOUGEMESSAGE) = MsgBoxResult.Yes Then
 
                         ' A root-level target accepts the folder without the parent check below.
                         If targetNode.Parent Is Nothing = True Then
                             oTreeNode.Remove()
                             targetNode.Nodes.Add(oTreeNode)
-                            XLibrariesData.ChangeParentFolder(intFolderID, oTreeNode.Tag)
+                            XLibrariesData.ChangeParentFolder(strFolderID, oTreeNode.Tag)
                         Else
                             ' The move is refused when the dragged folder is the target's parent
                             ' or any folder above it. Tags are trimmed before the comparison.
@@ -610,7 +610,7 @@ Partial Public Class SymbolLibraryUI
                             If oAncestor Is Nothing Then
                                 oTreeNode.Remove()
                                 targetNode.Nodes.Add(oTreeNode)
-                                XLibrariesData.ChangeParentFolder(intFolderID, oTreeNode.Tag)
+                                XLibrariesData.ChangeParentFolder(strFolderID, oTreeNode.Tag)
                             Else
                                 MsgBox(oResManager.GetString("ParentFolderCanNotMoveToItsOwnChildFolder"), MsgBoxStyle.Information, DIALOUGEMESSAGE)
                                 XLibrariesData.Dispose()

@@ -24,7 +24,6 @@ Partial Public Class SymbolLibraryUI
             ' folder icon unpainted, and is 10 pixels wider.
             bounds.Width += 10
             bounds.X += 35
-            Dim depth As Integer = bounds.Left
             Dim brush As SolidBrush = New SolidBrush(Color.LightSkyBlue)
             e.Graphics.FillRectangle(brush, bounds)
             brush.Dispose()
@@ -45,7 +44,7 @@ Partial Public Class SymbolLibraryUI
                     img = My.Resources.Resources.collapse_16
                 End If
                 Dim g As Graphics = Graphics.FromImage(img)
-                Dim hIcon As IntPtr = g.GetHdc
+                Dim hdc As IntPtr = g.GetHdc
                 g.ReleaseHdc()
                 g.Dispose()
                 e.Graphics.DrawImage(img, pt)
@@ -58,7 +57,7 @@ Partial Public Class SymbolLibraryUI
                     img1 = My.Resources.Resources.Closed_standing_folder_64_32_24_16
                 End If
                 g = Graphics.FromImage(img1)
-                hIcon = g.GetHdc
+                hdc = g.GetHdc
                 g.ReleaseHdc()
                 g.Dispose()
                 e.Graphics.DrawImage(img1, pt1)
@@ -68,14 +67,13 @@ Partial Public Class SymbolLibraryUI
                     fnt = TreeViewHyDwExplorer.Font
                 End If
                 Dim brush As Brush = SystemBrushes.WindowText
-                Dim col As Color = Color.Red
 
                 ' Widening by 95 and then insetting 35 on each side moves the text 35 pixels right
                 ' and adds a net 25 pixels of width. For bounds at X 40 with width 60, the text
                 ' box is X 75 with width 85.
-                Dim RenameBounds As Rectangle = bounds
-                RenameBounds.Width += 95
-                e.Graphics.DrawString(e.Node.Text, fnt, brush, Rectangle.Inflate(RenameBounds, -35, 0))
+                Dim TextBounds As Rectangle = bounds
+                TextBounds.Width += 95
+                e.Graphics.DrawString(e.Node.Text, fnt, brush, Rectangle.Inflate(TextBounds, -35, 0))
             End If
         Else
             If Not e.Node.Bounds.X = "0" Then
@@ -93,9 +91,9 @@ Partial Public Class SymbolLibraryUI
                     fnt = TreeViewHyDwExplorer.Font
                 End If
                 Dim brush As Brush = SystemBrushes.WindowText
-                Dim RenameBounds As Rectangle = bounds
-                RenameBounds.Width += 95
-                e.Graphics.DrawString(e.Node.Text, fnt, brush, Rectangle.Inflate(RenameBounds, -35, 0))
+                Dim TextBounds As Rectangle = bounds
+                TextBounds.Width += 95
+                e.Graphics.DrawString(e.Node.Text, fnt, brush, Rectangle.Inflate(TextBounds, -35, 0))
             End If
         End If
     End Sub
@@ -182,17 +180,17 @@ Partial Public Class SymbolLibraryUI
     End Sub
     Private Sub tsbConfigureDCValve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmConfigureAddDCValeSymbol.Click, tsbConfigureDCValve.Click
         Dim oResult As Boolean
-        Dim AppName As String
-        Dim LibPath As String = String.Empty
-        Dim mfilename As String = String.Empty
+        Dim LibraryName As String
+        Dim DatabasePath As String = String.Empty
+        Dim DataLibrary As String = String.Empty
         If TreeViewHyDwExplorer.SelectedNode Is Nothing Then
             MsgBox(oResManager.GetString("SelectFolderToAddSymbol"), , Me.ParentForm.Text)
             Exit Sub
         End If
 
 
-        AppName = mvarCurrentLibraryName
-        GetDatabaseNamebyLibraryName(AppName, mfilename, LibPath)
+        LibraryName = mvarCurrentLibraryName
+        GetDatabaseNamebyLibraryName(LibraryName, DataLibrary, DatabasePath)
 
         oResult = False
         Try
@@ -210,9 +208,9 @@ Partial Public Class SymbolLibraryUI
         If TreeViewHyDwExplorer.SelectedNode Is Nothing Then
             Exit Sub
         End If
-        Dim AppPath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
+        Dim DatabasePath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
         EditComponentType.SetResourceManager(oResManager)
-        Dim oEditcomponentType As New EditComponentType(CInt(TreeViewHyDwExplorer.SelectedNode.Tag), AppPath, mvarIsSubSystem)
+        Dim oEditcomponentType As New EditComponentType(CInt(TreeViewHyDwExplorer.SelectedNode.Tag), DatabasePath, mvarIsSubSystem)
         oEditcomponentType.ShowDialog()
     End Sub
     ''' <summary>
@@ -223,12 +221,12 @@ Partial Public Class SymbolLibraryUI
         NodeSelectedProgramatcally = True
         If TreeViewHyDwExplorer.SelectedNode IsNot Nothing Then
 
-            Dim AppPath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
+            Dim DatabasePath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
             Dim Node As TreeNode = TreeViewHyDwExplorer.SelectedNode.PrevNode
             If Node IsNot Nothing Then
                 Dim SelNodeid As Integer = CInt(TreeViewHyDwExplorer.SelectedNode.Tag)
                 Dim nodeid As Integer = CInt(Node.Tag)
-                Dim oLibData As New LibrariesData(AppPath)
+                Dim oLibData As New LibrariesData(DatabasePath)
                 oLibData.ChangeNodeOrder(SelNodeid, nodeid)
                 oLibData.Dispose()
                 oLibData = Nothing
@@ -255,12 +253,12 @@ Partial Public Class SymbolLibraryUI
         NodeSelectedProgramatcally = True
         If TreeViewHyDwExplorer.SelectedNode IsNot Nothing Then
 
-            Dim AppPath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
+            Dim DatabasePath As String = GetDataBasePathByLibraryName(mvarCurrentLibraryName)
             Dim Node As TreeNode = TreeViewHyDwExplorer.SelectedNode.NextNode
             If Node IsNot Nothing Then
                 Dim SelNodeid As Integer = CInt(TreeViewHyDwExplorer.SelectedNode.Tag)
                 Dim nodeid As Integer = CInt(Node.Tag)
-                Dim oLibData As New LibrariesData(AppPath)
+                Dim oLibData As New LibrariesData(DatabasePath)
                 oLibData.ChangeNodeOrder(SelNodeid, nodeid)
                 oLibData.Dispose()
                 oLibData = Nothing
@@ -289,14 +287,14 @@ Partial Public Class SymbolLibraryUI
     End Sub
 
     Private Sub ImportModelDataLinkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportModelDataLinkToolStripMenuItem.Click, ImportModelDataLinkToolStripMenuItem1.Click
-        Dim ModuleName, DatabaseName, LibraryPath, DBFileName As String
+        Dim SymbolPath, DatabasePath, ComponentTypeName, DataLibrary As String
         Dim Appid, LibraryIDTobeLinked As Integer
         Dim LibraryName As String
-        ModuleName = String.Empty
-        DatabaseName = String.Empty
-        LibraryPath = String.Empty
-        DBFileName = String.Empty
-        Dim AppPath As String = String.Empty
+        SymbolPath = String.Empty
+        DatabasePath = String.Empty
+        ComponentTypeName = String.Empty
+        DataLibrary = String.Empty
+        Dim ApplicationName As String = String.Empty
 
         LibraryIDTobeLinked = mvarCurrentLibraryID
         LibraryName = mvarCurrentLibraryName
@@ -306,17 +304,17 @@ Partial Public Class SymbolLibraryUI
             LibraryName = mvarParentLibraryName
             LibraryIDTobeLinked = mvarParentLibraryID
         End If
-        GetDatabaseNamebyLibraryName(LibraryName, DBFileName, DatabaseName)
+        GetDatabaseNamebyLibraryName(LibraryName, DataLibrary, DatabasePath)
         ' The grid Tag carries the symbol's drawing name, which identifies the symbol for lookup,
         ' linking and refresh.
-        GetSymbolDetailsByDrawingName(DatabaseName, CStr(Me.dgvLinkedModels.Tag), ModuleName, AppPath, LibraryPath)
+        GetSymbolDetailsByDrawingName(DatabasePath, CStr(Me.dgvLinkedModels.Tag), SymbolPath, ApplicationName, ComponentTypeName)
         Dim oHyDrwGen As New HyDrawGenData()
-        Appid = oHyDrwGen.GetApplicationID(AppPath)
+        Appid = oHyDrwGen.GetApplicationID(ApplicationName)
         oHyDrwGen.Dispose()
         oHyDrwGen = Nothing
         Try
             HyDraw_ImportModelData.ImportfromExcel.SetResourceManager(oResManager)
-            Dim objImportModelData As New HyDraw_ImportModelData.ImportfromExcel(Appid, LibraryPath, True, True)
+            Dim objImportModelData As New HyDraw_ImportModelData.ImportfromExcel(Appid, ComponentTypeName, True, True)
             objImportModelData.ShowDialog()
             Try
                 Dim NewModelCodeArray() As Integer
@@ -354,7 +352,7 @@ Partial Public Class SymbolLibraryUI
     End Sub
     ''' <summary>
     ''' Returns False and leaves the grid untouched when the save is refused. On success it raises
-    ''' oIsDeleted and reloads the linked models.
+    ''' oModelChangesHandled and reloads the linked models.
     ''' </summary>
     Private Function saveModelData(ByVal ShowpromptForReqData As Boolean) As Boolean
         Dim modelCodeID As Integer
@@ -365,7 +363,7 @@ Partial Public Class SymbolLibraryUI
 
 
         If EditModelProperties1.SaveModel(modelCodeID, ShowpromptForReqData) = True Then
-            oIsDeleted = True
+            oModelChangesHandled = True
 
             PopulateLinkedModelsData(CStr(Me.dgvLinkedModels.Tag))
 
@@ -393,15 +391,15 @@ Partial Public Class SymbolLibraryUI
         ' Only the file name, without folder or extension, is used to look up the links.
         Dim pSymbolName As String = oUtility.GetFileName(CStr(Me.dgvLinkedModels.Tag))
         pSymbolName = oUtility.GetFileNameWithOutExt(pSymbolName)
-        Dim oStyle As New ComponentData()
-        Dim oData As DataTable = oStyle.GetModelDataLinkedToSymbol(pSymbolName, If(mvarParentLibraryID > 0, mvarParentLibraryID, mvarCurrentLibraryID))
+        Dim oComponentData As New ComponentData()
+        Dim oData As DataTable = oComponentData.GetModelDataLinkedToSymbol(pSymbolName, If(mvarParentLibraryID > 0, mvarParentLibraryID, mvarCurrentLibraryID))
         ' With no linked rows the clipboard is left as it was.
         If oData.Rows.Count > 0 Then
             ' A private clipboard format name, read back only by the paste handler.
             Clipboard.SetData("CopieData", oData)
         End If
-        oStyle.Dispose()
-        oStyle = Nothing
+        oComponentData.Dispose()
+        oComponentData = Nothing
     End Sub
     Private Sub tsmPastAllLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPastAllLink.Click
         Dim oData As DataTable = Nothing
@@ -419,17 +417,17 @@ Partial Public Class SymbolLibraryUI
             LibraryIDTobeLinked = mvarParentLibraryID
         End If
 
-        Dim oStyle As ComponentData
-        oStyle = New ComponentData()
+        Dim oComponentData As ComponentData
+        oComponentData = New ComponentData()
         Dim i As Integer
-        Dim modelCode As String
+        Dim modelCodeID As String
         For i = 0 To oData.Rows.Count - 1
             ' Column 0 of the copied table is the model code ID and must convert to an integer.
-            modelCode = oData.Rows(i).Item(0)
-            oStyle.LinkComponentToSymbol(CStr(Me.dgvLinkedModels.Tag), CInt(modelCode), LibraryIDTobeLinked)
+            modelCodeID = oData.Rows(i).Item(0)
+            oComponentData.LinkComponentToSymbol(CStr(Me.dgvLinkedModels.Tag), CInt(modelCodeID), LibraryIDTobeLinked)
         Next i
-        oStyle.Dispose()
-        oStyle = Nothing
+        oComponentData.Dispose()
+        oComponentData = Nothing
 
         PopulateLinkedModelsData(CStr(Me.dgvLinkedModels.Tag))
 
@@ -487,11 +485,11 @@ Partial Public Class SymbolLibraryUI
         Me.dgvLinkedModels.DataSource = Nothing
         ' The button stays disabled until the search finishes.
         Me.btnSearch.Enabled = False
-        Dim Appid As Integer
-        Dim AppPath As String = String.Empty
-        Dim LibraryPath As String = String.Empty
-        GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, AppPath, LibraryPath)
-        Dim oLib As New LibrariesData(LibraryPath)
+        Dim ComponentTypeID As Integer
+        Dim DataLibrary As String = String.Empty
+        Dim DatabasePath As String = String.Empty
+        GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, DataLibrary, DatabasePath)
+        Dim oLib As New LibrariesData(DatabasePath)
         Dim fromDate As New Date
         Dim toDate As New Date
         ' The range comes from the calendar selection, not from parsing the text; the text only
@@ -501,34 +499,33 @@ Partial Public Class SymbolLibraryUI
             toDate = MonthCalendar1.SelectionEnd
         End If
         ' -1 stands for no component type filter.
-        Appid = -1
+        ComponentTypeID = -1
         If Not cmbComponentType.Text.Trim = String.Empty Then
-            Appid = cmbComponentType.SelectedValue
+            ComponentTypeID = cmbComponentType.SelectedValue
         End If
         Dim oComponnet As New ComponentData
         Dim DataOfSymbolsLinkedtoModel As DataTable = Nothing
         ' The model lookup runs only when a code or description is given; otherwise Nothing is
         ' passed to the symbol search.
         If Not TxtModelCode.Text.Trim = String.Empty Or Not txtModelDescription.Text.Trim = String.Empty Then
-            DataOfSymbolsLinkedtoModel = oComponnet.GetSymbolsLinkedToModelCode(Me.TxtModelCode.Text.Trim(), Me.txtModelDescription.Text.Trim(), Appid)
+            DataOfSymbolsLinkedtoModel = oComponnet.GetSymbolsLinkedToModelCode(Me.TxtModelCode.Text.Trim(), Me.txtModelDescription.Text.Trim(), ComponentTypeID)
         End If
         oComponnet.Dispose()
         oComponnet = Nothing
-        Dim DtlModels As DataTable = oLib.SearchForSymbols(fromDate, toDate, Appid, DataOfSymbolsLinkedtoModel)
-        If Not DtlModels Is Nothing Then
-            If (DtlModels.Rows.Count > 0) Then
-                Dim N As Integer = DtlModels.Rows.Count
+        Dim DtlSymbols As DataTable = oLib.SearchForSymbols(fromDate, toDate, ComponentTypeID, DataOfSymbolsLinkedtoModel)
+        If Not DtlSymbols Is Nothing Then
+            If (DtlSymbols.Rows.Count > 0) Then
                 ' Above 1000 matches the user is warned and only the first 1000 are shown.
-                If N > 1000 Then
-                    Dim ss As String
-                    ss = oResManager.GetString("ThereAre") & " " & DtlModels.Rows.Count & " " & oResManager.GetString("SymbolsMatchingToSearchCriteria")
-                    ss = ss & Environment.NewLine & oResManager.GetString("First1000ItemsAreDisplayedRefineTheSearchCriteriaForMoreAccurateResult")
-                    MsgBox(ss, , DIALOUGEMESSAGE)
+                If DtlSymbols.Rows.Count > 1000 Then
+                    Dim strMessage As String
+                    strMessage = oResManager.GetString("ThereAre") & " " & DtlSymbols.Rows.Count & " " & oResManager.GetString("SymbolsMatchingToSearchCriteria")
+                    strMessage = strMessage & Environment.NewLine & oResManager.GetString("First1000ItemsAreDisplayedRefineTheSearchCriteriaForMoreAccurateResult")
+                    MsgBox(strMessage, , DIALOUGEMESSAGE)
                     SearchedSymbolsViews = True
-                    ShowSymbols(DtlModels, 1000)
+                    ShowSymbols(DtlSymbols, 1000)
                 Else
                     SearchedSymbolsViews = True
-                    ShowSymbols(DtlModels, 0)
+                    ShowSymbols(DtlSymbols, 0)
                 End If
 
             Else
@@ -549,10 +546,10 @@ Partial Public Class SymbolLibraryUI
         Me.btnSearch.Enabled = True
     End Sub
     Private Sub populateComponentType()
-        Dim AppPath As String = String.Empty
-        Dim LibraryPath As String = String.Empty
-        GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, AppPath, LibraryPath)
-        Dim [Lib] As New LibrariesData(LibraryPath)
+        Dim DataLibrary As String = String.Empty
+        Dim DatabasePath As String = String.Empty
+        GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, DataLibrary, DatabasePath)
+        Dim [Lib] As New LibrariesData(DatabasePath)
         Dim ComponentTypeList As DataTable = [Lib].GetComponentTypeIDsUsed()
         [Lib].Dispose()
         [Lib] = Nothing

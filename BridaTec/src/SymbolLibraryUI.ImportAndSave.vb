@@ -35,8 +35,8 @@ Partial Public Class SymbolLibraryUI
             If mHXARefSelectedSymbols.Count > 0 Then
 
                 Dim lDatabasePath As String = String.Empty
-                Dim lDatabaseName As String = String.Empty
-                GetDatabaseNamebyLibraryName(mvarParentLibraryName, lDatabaseName, lDatabasePath)
+                Dim lDataLibrary As String = String.Empty
+                GetDatabaseNamebyLibraryName(mvarParentLibraryName, lDataLibrary, lDatabasePath)
 
                 '1 fetch symbol data from library
                 Dim oSymbolDataLayer As New LibrariesData(lDatabasePath, String.Empty, Nothing)
@@ -51,7 +51,7 @@ Partial Public Class SymbolLibraryUI
                 oSymbolDataLayer = Nothing
 
                 If oNewTable.Rows.Count > 0 Then
-                    GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, lDatabaseName, lDatabasePath)
+                    GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, lDataLibrary, lDatabasePath)
                     oSymbolDataLayer = New LibrariesData(lDatabasePath, String.Empty, Nothing)
                     For Each dr As DataRow In oNewTable.Rows
 
@@ -97,25 +97,24 @@ Partial Public Class SymbolLibraryUI
 
     ''' <summary>
     ''' Returns False only when the user chooses to save and saving fails. Any other outcome sets
-    ''' oIsDeleted, so later calls return True without asking again.
+    ''' oModelChangesHandled, so later calls return True without asking again.
     ''' </summary>
     Public Function SaveModelDataChanges() As Boolean
-        If Not oIsDeleted Then
-            Dim lResult As Boolean = EditModelProperties1.IsAnyChange()
-            If lResult = True Then
+        If Not oModelChangesHandled Then
+            If EditModelProperties1.IsAnyChange() = True Then
                 Dim ans As MsgBoxResult = MsgBox(oResManager.GetString("DoYouWantToSaveChangesof") & " " &
                                                  Parent.Text & "?", MsgBoxStyle.YesNo, Parent.Text)
                 If ans = MsgBoxResult.Yes Then
                     If saveModelData(False) = True Then
-                        oIsDeleted = True
+                        oModelChangesHandled = True
                         Return True
                     Else
-                        oIsDeleted = False
+                        oModelChangesHandled = False
                         Return False
 
                     End If
                 Else
-                    oIsDeleted = True
+                    oModelChangesHandled = True
                     Return True
                 End If
             End If
@@ -144,20 +143,20 @@ Partial Public Class SymbolLibraryUI
             Dim oPropertyName As String = "ProductionTestTime"
             Dim oModelCode, oModelCodeID As String
 
-            Dim dtl As New ComponentData("", Nothing)
+            Dim oComponentData As New ComponentData("", Nothing)
             For Each row As DataGridViewRow In dgvLinkedModels.Rows
 
                 ' The first grid column must hold the model code that the lookup expects.
                 oModelCode = row.Cells(0).Value
                 'get modelcodeid of selected model code
-                oModelCodeID = dtl.getModelCodeIDbyModelCode(oModelCode)
+                oModelCodeID = oComponentData.getModelCodeIDbyModelCode(oModelCode)
 
                 ' Every model in the grid gets the same ProductionTestTime of 180. An exception
                 ' stops the loop, but models already updated keep the new value.
-                dtl.UpdatePropertyValue(oPropertyName, oModelCodeID, 180)
+                oComponentData.UpdatePropertyValue(oPropertyName, oModelCodeID, 180)
 
             Next
-            dtl = Nothing
+            oComponentData = Nothing
             MsgBox("Data updated.")
         Catch ex As Exception
             MsgBox("Error! " & ex.Message)
@@ -175,7 +174,7 @@ Partial Public Class SymbolLibraryUI
 
     Private Sub tsbEditSymbolProp_Click(sender As System.Object, e As System.EventArgs) Handles tsbEditSymbolProp.Click
         Dim item As ListViewItem = Nothing
-        Dim lParentLibraryName As String
+        Dim lDataLibrary As String
         Dim lDatabasePath As String
         If ListViewHyDwExplorer.SelectedItems.Count > 0 Then
             item = ListViewHyDwExplorer.SelectedItems(0)
@@ -184,7 +183,7 @@ Partial Public Class SymbolLibraryUI
             If mvarIsSubSystem Then
                 ' For a sub-system the database file is looked up by name and placed under the
                 ' sub-system MenuData folder. Otherwise the library's own path is used.
-                lDatabaseName = GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, lParentLibraryName, lDatabasePath)
+                lDatabaseName = GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, lDataLibrary, lDatabasePath)
                 lDatabasePath = oUtility.SubSystemDataPath & "\MenuData\" & lDatabaseName
             Else
                 lDatabasePath = GetDataBasePathByLibraryName(mvarCurrentLibraryName)

@@ -179,9 +179,9 @@ Partial Public Class SymbolLibraryUI
 
     Private Sub PopulateLibraryDropDown()
         cmboLibrary.Items.Clear()
-        For tmpLibrary As Integer = 0 To myLibrary.GetCount - 1
-            If myLibrary.IsSubSystem(tmpLibrary) = False Then
-                cmboLibrary.Items.Add(myLibrary.GetLibraryName(tmpLibrary))
+        For LibraryIndex As Integer = 0 To myLibrary.GetCount - 1
+            If myLibrary.IsSubSystem(LibraryIndex) = False Then
+                cmboLibrary.Items.Add(myLibrary.GetLibraryName(LibraryIndex))
             End If
         Next
         Try
@@ -229,11 +229,11 @@ Partial Public Class SymbolLibraryUI
 
     Public Function SymbolUsedInChildLibraries(ByVal DrawingName As String) As Boolean
         Dim mDataBasePath As String = String.Empty
-        Dim LibraryName As String = String.Empty
+        Dim DataLibrary As String = String.Empty
         ' Child libraries whose database file does not exist are skipped. The search stops at the
         ' first child that contains the symbol.
         For Each ChildLib As String In ChildLibrarygNames
-            MExplorer.GetDatabaseNamebyLibraryName(ChildLib, LibraryName, mDataBasePath)
+            MExplorer.GetDatabaseNamebyLibraryName(ChildLib, DataLibrary, mDataBasePath)
             If System.IO.File.Exists(mDataBasePath) = True Then
                 Dim lData As New HyDrawDataManger.LibrariesData(mDataBasePath)
                 Dim SymbolExist = lData.IsSymbolExist(DrawingName)
@@ -256,8 +256,8 @@ Partial Public Class SymbolLibraryUI
         End If
 
         Dim mDataBasePath As String = String.Empty
-        Dim mLibraryName As String = String.Empty
-        Dim Value = MExplorer.GetDatabaseNamebyLibraryName(LibraryName, mLibraryName, mDataBasePath)
+        Dim mDataLibrary As String = String.Empty
+        MExplorer.GetDatabaseNamebyLibraryName(LibraryName, mDataLibrary, mDataBasePath)
 
 
         ldata = New HyDrawDataManger.LibrariesData(mDataBasePath)
@@ -294,16 +294,16 @@ Partial Public Class SymbolLibraryUI
     End Sub
     Private Sub SelectDatabase()
         Dim mDataBasePath As String = String.Empty
-        Dim mLibraryName As String = String.Empty
+        Dim mDataLibrary As String = String.Empty
 
-        Dim LibraryName As String = MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, mLibraryName, mDataBasePath)
+        Dim DatabaseFileName As String = MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, mDataLibrary, mDataBasePath)
         ' For subsystems the database is looked for under the subsystem data path, using the name
         ' returned by the lookup.
         If mvarCurrentLibraryName = "SubSystems" Then
             Dim oUtility As New HyDrawLibraryManager_Utility.CUtility
             Dim SubSystem_DataPath As String = oUtility.SubSystemDataPath
             oUtility = Nothing
-            mDataBasePath = SubSystem_DataPath & "\MenuData\" & LibraryName
+            mDataBasePath = SubSystem_DataPath & "\MenuData\" & DatabaseFileName
 
         End If
 
@@ -451,8 +451,8 @@ Partial Public Class SymbolLibraryUI
 
 
             Dim mDataBasePath As String = String.Empty
-            Dim LibraryName As String = String.Empty
-            MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, LibraryName, mDataBasePath)
+            Dim DataLibrary As String = String.Empty
+            MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, DataLibrary, mDataBasePath)
             ' In a search-results view the tree is moved to the clicked symbol's folder. The match
             ' is searched for first among top-level nodes and then recursively.
             If SearchedSymbolsViews Then
@@ -626,18 +626,18 @@ Partial Public Class SymbolLibraryUI
     Private Sub UpdateDispalyOrder()
 
         Dim mDataBasePath As String = String.Empty
-        Dim LibraryName As String = String.Empty
-        Dim Value = MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, LibraryName, mDataBasePath)
+        Dim DataLibrary As String = String.Empty
+        MExplorer.GetDatabaseNamebyLibraryName(mvarCurrentLibraryName, DataLibrary, mDataBasePath)
         Dim ldata = New HyDrawDataManger.LibrariesData(mDataBasePath)
 
-        Dim CurrentFolder As String
+        Dim SymbolPath As String
         Dim FileName As String
         For i = 0 To ListViewHyDwExplorer.Items.Count - 1
-            CurrentFolder = ListViewHyDwExplorer.Items(i).Tag
+            SymbolPath = ListViewHyDwExplorer.Items(i).Tag
 
             ' The symbol key is the last path segment up to its first dot. For example,
             ' "C:\Lib\Pump.Small.gif" becomes "Pump".
-            Dim tmpSplit As String() = CurrentFolder.Split("\")
+            Dim tmpSplit As String() = SymbolPath.Split("\")
             FileName = tmpSplit(tmpSplit.Length - 1)
             tmpSplit = FileName.Split(".")
             FileName = tmpSplit(0)

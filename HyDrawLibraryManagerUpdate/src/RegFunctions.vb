@@ -37,11 +37,11 @@ Module RegFunctions
     Public Sub SetRegValue(ByRef hKey As Integer, ByRef lpszSubKey As String, ByVal sName As String, ByVal sValue As String)
 
         Dim hCurKey As Integer
-        Dim r1 As SECURITY_ATTRIBUTES
+        Dim SecurityAttributes As SECURITY_ATTRIBUTES
 
         ' RegCreateKeyEx opens the key if it already exists and creates it otherwise. The returned
         ' handle is then used for the write.
-        RegCreateKeyEx(hKey, lpszSubKey, 0, "", REG_OPTION_NON_VOLATILE, KEY_ALL_ACCESS, r1, hCurKey, CREATE_NEW)
+        RegCreateKeyEx(hKey, lpszSubKey, 0, "", REG_OPTION_NON_VOLATILE, KEY_ALL_ACCESS, SecurityAttributes, hCurKey, CREATE_NEW)
         ' The size counts the terminating null, so "abc" is written as 4 bytes of REG_SZ data.
         RegSetValueEx(hCurKey, sName, 0, REG_SZ, sValue, Len(sValue) + 1)
         RegCloseKey(hCurKey)
@@ -50,28 +50,28 @@ Module RegFunctions
 
     Public Function GetRegValue(ByRef hKey As Integer, ByRef lpszSubKey As String, ByRef szKeyName As String)
 
-        Dim hKeyId As Integer, l1 As Integer, retVal As Integer
+        Dim hKeyId As Integer, cbData As Integer, retVal As Integer
         Dim sValue As String
 
         On Error GoTo ErrHandler
 
-        ' The buffer holds 255 characters. On success, l1 is overwritten with the stored byte
+        ' The buffer holds 255 characters. On success, cbData is overwritten with the stored byte
         ' count, which includes the terminating null.
         sValue = Space(255)
-        l1 = Len(sValue)
+        cbData = Len(sValue)
 
         RegOpenKeyEx(hKey, lpszSubKey, 0, KEY_QUERY_VALUE, hKeyId)
 
-        retVal = RegQueryValueEx(hKeyId, szKeyName, 0, REG_SZ, sValue, l1)
+        retVal = RegQueryValueEx(hKeyId, szKeyName, 0, REG_SZ, sValue, cbData)
 
         ' The key is closed before the result is checked, so the handle is released on both the
         ' success and failure paths.
         RegCloseKey(hKeyId)
 
         If retVal = ERROR_SUCCESS Then
-            ' Drops the terminating null. For example, "C:\Lib" comes back with l1 = 7, so 6
+            ' Drops the terminating null. For example, "C:\Lib" comes back with cbData = 7, so 6
             ' characters are returned.
-            GetRegValue = Left(sValue, l1 - 1)
+            GetRegValue = Left(sValue, cbData - 1)
         Else
             ' A missing key or value yields an empty string rather than an error.
             GetRegValue = ""

@@ -88,7 +88,7 @@ Public Class FEditUserMenuItem
     ''' IsButtonOKClicked.
     ''' </summary>
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        Dim Msg As String
+        Dim DataLibrary As String
         Dim Database As String
         Dim LibraryData As LibrariesData
         ' The name is trimmed, and TextBoxName's MaxLength caps typed input at 50 characters.
@@ -104,10 +104,10 @@ Public Class FEditUserMenuItem
             Exit Sub
         End If
 
-        Msg = String.Empty
+        DataLibrary = String.Empty
         Database = String.Empty
         ' Database is filled in by reference from the library name.
-        MExplorer.GetDatabaseNamebyLibraryName(mvarLibraryName, Msg, Database)
+        MExplorer.GetDatabaseNamebyLibraryName(mvarLibraryName, DataLibrary, Database)
         LibraryData = New LibrariesData(Database, String.Empty, Nothing)
 
         UpdateMsg = String.Empty

@@ -74,25 +74,25 @@ Public Class FNewUserMenuItem
 #End Region '"Public properties"
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        Dim driverName As String
+        Dim FolderName As String
 
         ' Trimmed before both the blank check and the duplicate check, so " Plans " is stored and
         ' compared as "Plans".
-        driverName = TextBoxNodeName.Text.Trim
-        If driverName = "" Then
+        FolderName = TextBoxNodeName.Text.Trim
+        If FolderName = "" Then
             MsgBox(oResManager.GetString("EnterFolderName"), MsgBoxStyle.OkOnly, Text)
             TextBoxNodeName.Focus()
         Else
-            Dim newLibConnectionString As String = String.Empty
-            Dim newLibraryConnectionString As String = String.Empty
-            ' Only the second connection string is passed on to LibrariesData.
-            MExplorer.GetDatabaseNamebyLibraryName(mvarLibraryName, newLibConnectionString, newLibraryConnectionString)
-            Dim [lib] As New HyDrawDataManger.LibrariesData(newLibraryConnectionString, String.Empty, Nothing)
+            Dim DataLibrary As String = String.Empty
+            Dim DatabasePath As String = String.Empty
+            ' Only the database path is passed on to LibrariesData.
+            MExplorer.GetDatabaseNamebyLibraryName(mvarLibraryName, DataLibrary, DatabasePath)
+            Dim [lib] As New HyDrawDataManger.LibrariesData(DatabasePath, String.Empty, Nothing)
             Dim errMsg As String = String.Empty
 
             ' Every early exit disposes the library object first, so any new exit path should do
             ' the same.
-            If [lib].IsMenuItemExist(mvarParentNodeID, driverName) Then
+            If [lib].IsMenuItemExist(mvarParentNodeID, FolderName) Then
                 MsgBox(oResManager.GetString("FolderNameAlreadyExistsEnterADifferentName"), MsgBoxStyle.OkOnly, Text)
                 TextBoxNodeName.Focus()
                 [lib].Dispose()
@@ -100,7 +100,7 @@ Public Class FNewUserMenuItem
                 Exit Sub
             End If
 
-            If Not [lib].AddMenuItem(mvarParentNodeID, driverName) Then
+            If Not [lib].AddMenuItem(mvarParentNodeID, FolderName) Then
                 MsgBox(errMsg, MsgBoxStyle.OkOnly, Text)
                 [lib].Dispose()
                 [lib] = Nothing
@@ -109,7 +109,7 @@ Public Class FNewUserMenuItem
 
             ' Looked up by parent and name after the insert, which relies on the duplicate check
             ' above. NodeID stays 0 unless this point is reached.
-            mvarNodeID = [lib].GetMenuItemID(mvarParentNodeID, driverName)
+            mvarNodeID = [lib].GetMenuItemID(mvarParentNodeID, FolderName)
             [lib].Dispose()
             [lib] = Nothing
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -16,9 +16,8 @@ Module MExplorer
         oTreeView.Nodes.Clear()
         Dim DataLibraryName As String = String.Empty 'Data Library name will be updated in the FUNCTION 
         Dim strSql As String
-        Dim DataLibraryPath As String = String.Empty
-        Dim dataBaseName As String = GetDatabaseNamebyLibraryName(SelectedLibraryName, DataLibraryName, DataLibraryPath)
-        Dim DatabasePath As String = DataLibraryPath
+        Dim DatabasePath As String = String.Empty
+        GetDatabaseNamebyLibraryName(SelectedLibraryName, DataLibraryName, DatabasePath)
         ' Created on first use so UseSQLLibrary can be read.
         If oUtility Is Nothing Then
             oUtility = New HyDrawLibraryManager_Utility.CUtility
@@ -27,7 +26,6 @@ Module MExplorer
             ' In Access mode a missing database file leaves the tree cleared. In SQL mode the
             ' path is passed on unchecked.
             If Not File.Exists(DatabasePath) Then
-                Dim CurrentLibraryName As String = SelectedLibraryName
                 Exit Sub
             End If
         End If
@@ -123,7 +121,7 @@ Module MExplorer
     ''' "Lib-2" and an all-space name fail.
     ''' </summary>
     Public Function IsLibraryNameValid(ByVal LibraryName As String) As Boolean
-        Dim strConectRule As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ 0123456789"
+        Dim strAllowedChars As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ 0123456789"
         Dim i As Integer
         Dim strLibraryName As String
         strLibraryName = LibraryName.Trim
@@ -132,7 +130,7 @@ Module MExplorer
             Return False
         End If
         For i = 0 To strLibraryName.Length - 1
-            If strConectRule.IndexOf(strLibraryName.Chars(i)) < 0 Then
+            If strAllowedChars.IndexOf(strLibraryName.Chars(i)) < 0 Then
                 Return False
             End If
         Next
@@ -205,8 +203,7 @@ Module MExplorer
     End Function
     Public Function GetAccessConnectionStringOleDb(ByVal LibraryPath As String) As String
         ' The Jet 4.0 provider reads .mdb files and is available to 32-bit processes only.
-        Dim mySTR As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & LibraryPath & ";"
-        Return mySTR
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & LibraryPath & ";"
     End Function
     ''' <summary>
     ''' Returns one crop edge, picked by iPixelType. Top and left give one less than the first
@@ -375,12 +372,10 @@ Module MExplorer
         Dim ImageWidthR As Integer = 0
         Dim ImageHeightR As Integer = 0
         Dim LibraryPath As String
-        Dim DataLibrary As String
         Dim i As Integer
         Dim DrawingName, DrawingPath, DrawingPathAndName As String
 
         LibraryPath = GetSymbolLibraryPathByLibraryName(LibraryName)
-        DataLibrary = GetDataLibraryByLibraryName(LibraryName)
         ImageList.ColorDepth = ColorDepth.Depth32Bit
         ListViewExplorer.Items.Clear()
         For i = 0 To oCSymbolList.Count - 1
@@ -456,14 +451,14 @@ Module MExplorer
                 g.Dispose()
                 ' Image index i matches the symbol index because each pass of this loop adds
                 ' exactly one image, found or placeholder, in list order.
-                Dim LvItemTest As New System.Windows.Forms.ListViewItem("", i)
+                Dim LvItem As New System.Windows.Forms.ListViewItem("", i)
                 If StorDrawingNameInTag = False Then
-                    LvItemTest.Tag = DrawingPathAndName
+                    LvItem.Tag = DrawingPathAndName
                 Else
-                    LvItemTest.Tag = DrawingName
+                    LvItem.Tag = DrawingName
                 End If
-                ListViewExplorer.Items.Add(LvItemTest)
-                LvItemTest = Nothing
+                ListViewExplorer.Items.Add(LvItem)
+                LvItem = Nothing
             Else
                 ' Create the new bitmap and associated graphics object
                 Dim MyImage As Image = My.Resources.MissingSymbol
@@ -474,9 +469,9 @@ Module MExplorer
                 ImageList.Images.Add(bmp)
                 MyImage.Dispose()
                 g.Dispose()
-                Dim LvItemTest As New System.Windows.Forms.ListViewItem("", i)
-                LvItemTest.Tag = If(StorDrawingNameInTag, DrawingName, DrawingPathAndName)
-                ListViewExplorer.Items.Add(LvItemTest)
+                Dim LvItem As New System.Windows.Forms.ListViewItem("", i)
+                LvItem.Tag = If(StorDrawingNameInTag, DrawingName, DrawingPathAndName)
+                ListViewExplorer.Items.Add(LvItem)
             End If
         Next
         ' Assigned only after every image has been added; the list it replaces is released.

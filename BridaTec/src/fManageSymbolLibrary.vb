@@ -219,7 +219,7 @@ Public Class fManageSymbolLibrary
     ''' <summary>
     ''' This is the Close button. Its DialogResult is OK, so closing always returns OK.
     ''' </summary>
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         Me.Close()
     End Sub
 
@@ -254,7 +254,7 @@ Public Class fManageSymbolLibrary
         Dim TemplatePath As String
         Dim ManufacturerName As String
         Try
-            Dim LastMDB As String
+            Dim NewLibraryMdb As String
             Dim ID As Integer = myLibrary.GetLibraryIDByName(ParentLibrary)
             Dim ParentPath As String = myLibrary.GetLibraryPathByLibraryID(ID)
             TemplatePath = myLibrary.GetDatatPathByLibraryID(ID)
@@ -267,7 +267,7 @@ Public Class fManageSymbolLibrary
                 System.IO.Directory.CreateDirectory(LibraryPath & "\" & LibraryName)
             End If
 
-            LastMDB = LibraryPath & "\" & LibraryName & "\MenuData\" & LibraryName & ".mdb"
+            NewLibraryMdb = LibraryPath & "\" & LibraryName & "\MenuData\" & LibraryName & ".mdb"
 
             If oUtil.UseSQLLibrary Then
                 oHyDrawGenData.CreateNewSQLDatabase(LibraryName)
@@ -281,10 +281,10 @@ Public Class fManageSymbolLibrary
                 ' which is then trimmed below. File.Copy does not overwrite, so an existing target
                 ' file throws and is reported by the catch.
                 If ManufacturerName.Trim = String.Empty Then
-                    System.IO.File.Copy(My.Application.Info.DirectoryPath & "\Templates\SymbolLibraryTemplate.mdb", LastMDB)
+                    System.IO.File.Copy(My.Application.Info.DirectoryPath & "\Templates\SymbolLibraryTemplate.mdb", NewLibraryMdb)
 
                 Else
-                    System.IO.File.Copy(TemplatePath, LastMDB)
+                    System.IO.File.Copy(TemplatePath, NewLibraryMdb)
                 End If
 
             End If
@@ -309,7 +309,7 @@ Public Class fManageSymbolLibrary
                 oCompData.Dispose()
                 oCompData = Nothing
 
-                Dim olib As New HyDrawDataManger.LibrariesData(LastMDB)
+                Dim olib As New HyDrawDataManger.LibrariesData(NewLibraryMdb)
                 ' Symbols are removed first, so the menu cleanup that follows sees which menu
                 ' items no longer have symbols.
                 olib.DeleteSymbolNamesExcept(nTable)

@@ -57,14 +57,14 @@ Public Class fSetLibraryPath
             End If
 
             '----Data Migration End
-            Dim [lib] As New HyDrawLibraryManager_Utility.CUtility
-            If [lib] Is Nothing Then 'Validate Library Pointer
+            Dim oUtility As New HyDrawLibraryManager_Utility.CUtility
+            If oUtility Is Nothing Then 'Validate Library Pointer
             End If
             ' Paths are saved, trimmed, only after every check and any migration have passed.
-            [lib].DataPath = Trim(TextCompDataPath.Text)
-            [lib].SymbolLibraryPath = Trim(TextLibraryDataPath.Text)
-            [lib].SubSystemDataPath = Trim(TextStackDataPath.Text)
-            [lib] = Nothing
+            oUtility.DataPath = Trim(TextCompDataPath.Text)
+            oUtility.SymbolLibraryPath = Trim(TextLibraryDataPath.Text)
+            oUtility.SubSystemDataPath = Trim(TextStackDataPath.Text)
+            oUtility = Nothing
 
             ' Set before Close so the caller of ShowDialog receives OK.
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -87,19 +87,19 @@ Public Class fSetLibraryPath
             Exit Sub
         Else
             TextCompDataPath.Text = FolderBrowserDialog1.SelectedPath
-            Dim nsPath As String = FolderBrowserDialog1.SelectedPath
+            Dim ParentFolder As String = FolderBrowserDialog1.SelectedPath
             ' Keeps the parent folder with its trailing backslash or slash, e.g. "C:\HyDraw Library\Data"
             ' gives "C:\HyDraw Library\", so the siblings are looked up beside the data folder.
-            nsPath = nsPath.Substring(0, nsPath.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)
-            If (System.IO.Directory.Exists(nsPath & "Symbol Library")) Then
-                TextLibraryDataPath.Text = nsPath & "Symbol Library"
+            ParentFolder = ParentFolder.Substring(0, ParentFolder.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)
+            If (System.IO.Directory.Exists(ParentFolder & "Symbol Library")) Then
+                TextLibraryDataPath.Text = ParentFolder & "Symbol Library"
             Else
                 ' A sibling that is not found clears the field, so an old path is not kept next to
                 ' a new data folder.
                 TextLibraryDataPath.Text = String.Empty
             End If
-            If (System.IO.Directory.Exists(nsPath & "SubSystems")) Then
-                TextStackDataPath.Text = nsPath & "SubSystems"
+            If (System.IO.Directory.Exists(ParentFolder & "SubSystems")) Then
+                TextStackDataPath.Text = ParentFolder & "SubSystems"
             Else
                 TextStackDataPath.Text = String.Empty
             End If
@@ -132,15 +132,15 @@ Public Class fSetLibraryPath
         End If
 
     End Sub
-    Private Sub fOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fSetLibraryPath_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' If reading the saved paths fails, the fields keep what was already filled in and the
         ' user enters the rest.
         Try
-            Dim oLibrary As New HyDrawLibraryManager_Utility.CUtility
-            TextCompDataPath.Text = oLibrary.DataPath
-            TextLibraryDataPath.Text = oLibrary.SymbolLibraryPath
-            TextStackDataPath.Text = oLibrary.SubSystemDataPath
-            oLibrary = Nothing
+            Dim oUtility As New HyDrawLibraryManager_Utility.CUtility
+            TextCompDataPath.Text = oUtility.DataPath
+            TextLibraryDataPath.Text = oUtility.SymbolLibraryPath
+            TextStackDataPath.Text = oUtility.SubSystemDataPath
+            oUtility = Nothing
         Catch ex As Exception
 
         End Try

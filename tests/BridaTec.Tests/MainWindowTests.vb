@@ -3,7 +3,7 @@ Imports System.IO
 Imports HyDrawDataManger
 
 ''' <summary>
-''' The jobs of the main window, through SymbolLibraryUI as FMain hosts it, on library data made
+''' What the main window does, through SymbolLibraryUI as FMain hosts it, on library data made
 ''' here: the library "Miscellaneous Symbols" with folders Valves (child Check) and Pumps, symbols
 ''' V1 and V2 in Valves and P1 in Pumps with their GIFs, models M1 (linked to V1) and M2, and the
 ''' child library "Child Lib" with one folder.
